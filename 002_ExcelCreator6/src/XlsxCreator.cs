@@ -11,7 +11,7 @@ namespace ExcelCreator6
 	/// アプリケーションから Excel ファイルを作成・編集できます。
 	/// </summary>
 	[ToolboxBitmap(typeof(XlsxCreator))]
-	public class XlsxCreator : System.ComponentModel.Component
+	public partial class XlsxCreator : System.ComponentModel.Component
 	{
 		/// <summary> 
 		/// 必要なデザイナ変数です。
@@ -198,7 +198,7 @@ namespace ExcelCreator6
 		{
 			// A negative return (a failed open) is stored as well, which makes the later CloseBook
 			// calls do nothing.
-			m_hBook = m_XlsxCrt.CreateBook(strFileName, sheetmax, version);
+			m_hBook = m_XlsxCrt.CreateBook(strFileName, sheetmax, (XlsxCrt.xlVersion)version);
 			SetError(m_XlsxCrt.ErrorNo);
 			return m_hBook;
 		}
@@ -291,7 +291,7 @@ namespace ExcelCreator6
         /// <returns>正しく実行された場合はブックハンドルが、エラーの場合はエラー番号が加算された負数が返ります。</returns>
 		public int CreateBook(int sheetmax, xlVersion version)
 		{
-            m_hBook = m_XlsxCrt.CreateBook(sheetmax, version);
+            m_hBook = m_XlsxCrt.CreateBook(sheetmax, (XlsxCrt.xlVersion)version);
 			SetError(m_XlsxCrt.ErrorNo);
 			return m_hBook;
 		}
@@ -369,7 +369,7 @@ namespace ExcelCreator6
 			int hBook;
             // Ex methods leave m_hBook untouched, so the single-book CloseBook overloads do not
             // see books opened this way.
-            hBook = m_XlsxCrt.CreateBookEx(strFileName, sheetmax, version, ref pID);
+            hBook = m_XlsxCrt.CreateBookEx(strFileName, sheetmax, (XlsxCrt.xlVersion)version, ref pID);
 			SetError(m_XlsxCrt.ErrorNo);
 			return hBook;
 		}
@@ -462,7 +462,7 @@ namespace ExcelCreator6
         public int CreateBookEx(int sheetmax, xlVersion version, ref ulong pID)
 		{
 			int hBook;
-            hBook = m_XlsxCrt.CreateBookEx(sheetmax, version, ref pID);
+            hBook = m_XlsxCrt.CreateBookEx(sheetmax, (XlsxCrt.xlVersion)version, ref pID);
 			SetError(m_XlsxCrt.ErrorNo);
 			return hBook;
 		}
@@ -909,7 +909,7 @@ namespace ExcelCreator6
         /// <param name="hftype">指定HeaderFooterの種類</param>
         public void Header2(string left, string center, string right, xlHeaderFooterType hftype)
         {
-            m_XlsxCrt.Header2(left, center, right, hftype);
+            m_XlsxCrt.Header2(left, center, right, (XlsxCrt.xlHeaderFooterType)hftype);
             SetError(m_XlsxCrt.ErrorNo);
         }
 
@@ -922,7 +922,7 @@ namespace ExcelCreator6
         /// <param name="hftype">指定HeaderFooterの種類</param>
         public void Footer2(string left, string center, string right, xlHeaderFooterType hftype)
         {
-            m_XlsxCrt.Footer2(left, center, right, hftype);
+            m_XlsxCrt.Footer2(left, center, right, (XlsxCrt.xlHeaderFooterType)hftype);
             SetError(m_XlsxCrt.ErrorNo);
         }
         #endregion
@@ -1507,7 +1507,7 @@ namespace ExcelCreator6
 		/// <returns>指定された座標値</returns>
 		public System.Drawing.Size MaxData(xlMaxEndPoint pt)
 		{
-			return m_XlsxCrt.MaxData(pt);
+			return m_XlsxCrt.MaxData((XlsxCrt.xlMaxEndPoint)pt);
 		}
 
 		/// <summary>
@@ -1517,7 +1517,7 @@ namespace ExcelCreator6
 		/// <returns>指定された座標値</returns>
 		public System.Drawing.Size MaxArea(xlMaxEndPoint pt)
 		{
-			return m_XlsxCrt.MaxArea(pt);
+			return m_XlsxCrt.MaxArea((XlsxCrt.xlMaxEndPoint)pt);
 		}
 		#endregion
 
@@ -1556,7 +1556,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsxCrt.VarInsertMode = value;
+				m_XlsxCrt.VarInsertMode = (XlsxCrt.xlVarInsertMode)value;
 			}
 		}
 
@@ -2126,7 +2126,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsxCrt.HeaderFooterMode = value;
+				m_XlsxCrt.HeaderFooterMode = (XlsxCrt.xlHeaderFooterMode)value;
 			}
 		}
 

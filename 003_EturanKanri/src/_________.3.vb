@@ -101,7 +101,7 @@ Friend Class C帳票_閲覧名簿抄本
 #End Region
 
     'ヘッダー情報の設定
-    Protected Overrides Sub ヘッダーデータ設定(ByRef objXlsC As ExcelCreator.XlsCreator)
+    Protected Overrides Sub ヘッダーデータ設定(ByRef objXlsC As ExcelCreator6.XlsxCreator)
 
         ' A single day prints as one date; differing start and end print as "start ～ end".
         Dim str開始日 As String = ""
@@ -119,7 +119,7 @@ Friend Class C帳票_閲覧名簿抄本
 
     End Sub
 
-    Protected Overrides Sub 明細データ設定(ByRef objXlsC As ExcelCreator.XlsCreator, ByVal intIndex As Integer, ByRef obj印刷明細データ As Object)
+    Protected Overrides Sub 明細データ設定(ByRef objXlsC As ExcelCreator6.XlsxCreator, ByVal intIndex As Integer, ByRef obj印刷明細データ As Object)
         Static str閲覧申請日キープ As String = ""
         Static str閲覧申請番号キープ As String = ""
 
@@ -154,7 +154,7 @@ Friend Class C帳票_閲覧名簿抄本
     ''' The extraction object must be a C抄本抽出 and not Nothing, since SetFile reads records from
     ''' it directly.
     ''' </summary>
-    Protected Overrides Sub データ設定(ByRef objXlsC As ExcelCreator.XlsCreator, Optional ByVal obj抽出 As C抽出 = Nothing)
+    Protected Overrides Sub データ設定(ByRef objXlsC As ExcelCreator6.XlsxCreator, Optional ByVal obj抽出 As C抽出 = Nothing)
         Call SetFile(CType(obj抽出, C抄本抽出))
     End Sub
 

@@ -24,7 +24,7 @@ Partial Class frmDebug
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.txtメッセージ = New System.Windows.Forms.TextBox()
-        Me.XlsCreator1 = New ExcelCreator.XlsCreator(Me.components)
+        Me.XlsCreator1 = New ExcelCreator6.XlsxCreator(Me.components)
         Me.SuspendLayout()
         '
         'txtメッセージ
@@ -59,5 +59,5 @@ Partial Class frmDebug
 
 End Sub
     Friend WithEvents txtメッセージ As System.Windows.Forms.TextBox
-    Friend WithEvents XlsCreator1 As ExcelCreator.XlsCreator
+    Friend WithEvents XlsCreator1 As ExcelCreator6.XlsxCreator
 End Class

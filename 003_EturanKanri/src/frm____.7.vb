@@ -1,5 +1,5 @@
 Imports System.IO
-Imports ExcelCreator
+Imports ExcelCreator6
 
 
 Public Class frm履歴情報
@@ -227,7 +227,7 @@ Public Class frm履歴情報
         Dim strTemplatePath As String
         Dim strBookPath As String
         Dim isCreate As Boolean
-        Dim xls As XlsCreator
+        Dim xls As XlsxCreator
 
 
         strTemplatePath =
@@ -245,7 +245,7 @@ Public Class frm履歴情報
         strBookPath = Path.Combine(Path.Combine(My.Application.Info.DirectoryPath, cTempFolder), cExcelName & cExcelFileExtension)
 
         isCreate = True
-        xls = New XlsCreator()
+        xls = New XlsxCreator()
         Try
             Dim PosHead As Size
             Dim PosData As Size
