@@ -295,9 +295,9 @@ Public Class Form1
         ' iCnt is 1 only on the test path, so only a test output is opened after creation.
         If iCnt = 1 Then
             ' Uses the same naming rule as MK_PDF, so this opens the file just written.
-            Dim Ff As String = Mid(TextBoxEx2.Text, TextBoxEx2.Text.LastIndexOf("\") + 2)
+            Dim Ff As String = Mid(TextBoxEx2.Text, TextBoxEx2.Text.LastIndexOfAny("\/".ToCharArray) + 2)
             Ff = iLeft(Ff, Ff.Length - 3) & "pdf"
-            Process.Start(App & "作成\" & Ff)
+            Process.Start((App & "作成\" & Ff).Replace("\", IO.Path.DirectorySeparatorChar))
         End If
         Exit Sub
 Err_POT:
@@ -332,26 +332,26 @@ Err_POT:
         doc.Open()
 
         Dim phrase As Phrase
-        phrase = Me.CreatePhrase("" & ChrW(57344) & "Ａ外字を含むテキスト" & ChrW(57344) & "" & ChrW(57344) & "かきくけこさしすせそ", fnt2, Gfnt, iTextSharp.text.Color.BLACK)
+        phrase = Me.CreatePhrase("" & ChrW(57344) & "Ａ外字を含むテキスト" & ChrW(57344) & "" & ChrW(57344) & "かきくけこさしすせそ", fnt2, Gfnt, iTextSharp.text.BaseColor.Black)
         Dim cb As PdfContentByte = writer.DirectContent
         Dim ct As New ColumnText(cb)
         ct.SetSimpleColumn(phrase, 100, 600, 300, 620, 20, Element.ALIGN_LEFT)
         ct.Go()
         ct.ClearChunks()
 
-        phrase = Me.CreatePhrase("" & ChrW(57344) & "Ｂ外字を含むテキスト" & ChrW(57344) & "" & ChrW(57344) & "かきくけこさしすせそ", fnt5, Gfnt, iTextSharp.text.Color.BLACK)
+        phrase = Me.CreatePhrase("" & ChrW(57344) & "Ｂ外字を含むテキスト" & ChrW(57344) & "" & ChrW(57344) & "かきくけこさしすせそ", fnt5, Gfnt, iTextSharp.text.BaseColor.Black)
         ct.SetSimpleColumn(phrase, 100, 540, 300, 560, 10, Element.ALIGN_LEFT)
         ct.Go()
         ct.ClearChunks()
 
-        phrase = Me.CreatePhrase("" & ChrW(57344) & "Ｃ外字を含むテキスト" & ChrW(57344) & "" & ChrW(57344) & "かきくけこさしすせそ", fnt5, Gfnt, iTextSharp.text.Color.BLACK)
+        phrase = Me.CreatePhrase("" & ChrW(57344) & "Ｃ外字を含むテキスト" & ChrW(57344) & "" & ChrW(57344) & "かきくけこさしすせそ", fnt5, Gfnt, iTextSharp.text.BaseColor.Black)
         ct.SetSimpleColumn(phrase, 100, 500, 300, 520, 10, Element.ALIGN_LEFT)
         ct.Go()
         ct.ClearChunks()
 
-        SET文字("" & ChrW(57344) & "Ｄ外字を含むテキスト" & ChrW(57344) & "" & ChrW(57344) & "かきくけこさしすせそたちつてと", 20, bf3, iTextSharp.text.Color.BLACK, ct, 100, 460, 300, 480, Element.ALIGN_LEFT)
+        SET文字("" & ChrW(57344) & "Ｄ外字を含むテキスト" & ChrW(57344) & "" & ChrW(57344) & "かきくけこさしすせそたちつてと", 20, bf3, iTextSharp.text.BaseColor.Black, ct, 100, 460, 300, 480, Element.ALIGN_LEFT)
 
-        SET文字("ＡＢＣＤＥ", 20, bf3, iTextSharp.text.Color.BLACK, ct, 100, 420, 500, 440, Element.ALIGN_LEFT)
+        SET文字("ＡＢＣＤＥ", 20, bf3, iTextSharp.text.BaseColor.Black, ct, 100, 420, 500, 440, Element.ALIGN_LEFT)
 
         cb = writer.DirectContent
         cb.MoveTo(255, 100)
@@ -480,7 +480,7 @@ Err_POT:
     '       : ０：ブランク
     '       : ０：左寄せ
     '-----------------------------------------------------
-    Private Sub SET文字(ByVal BUF As String, ByVal iFt As Integer, ByVal BF As BaseFont, ByVal iCol As Color, ByVal ColumnText As ColumnText, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer, Optional ByVal i寄せ As Integer = 0)
+    Private Sub SET文字(ByVal BUF As String, ByVal iFt As Integer, ByVal BF As BaseFont, ByVal iCol As BaseColor, ByVal ColumnText As ColumnText, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer, Optional ByVal i寄せ As Integer = 0)
         Dim phrase As Phrase
         ' "CNT" in any case is replaced by the running page number, which is then advanced.
         If BUF.ToUpper = "CNT" Then
@@ -512,7 +512,7 @@ Err_POT:
         ColumnText.ClearChunks()
 
     End Sub
-    Private Sub SET文字N(ByVal BUF As String, ByVal iFt As Integer, ByVal BF As BaseFont, ByVal icol As Color, ByVal ColumnText As ColumnText, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer)
+    Private Sub SET文字N(ByVal BUF As String, ByVal iFt As Integer, ByVal BF As BaseFont, ByVal icol As BaseColor, ByVal ColumnText As ColumnText, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer)
         Dim ifont As Single = iFt
 
         'フォント取得
@@ -521,7 +521,7 @@ Err_POT:
         Dim fsize As Single = BF.GetWidthPoint(BUF, ifont)
 
         Dim phrase As Phrase
-        phrase = CreatePhrase(BUF, fnt, Gfnt, iTextSharp.text.Color.BLACK)
+        phrase = CreatePhrase(BUF, fnt, Gfnt, iTextSharp.text.BaseColor.Black)
 
         ColumnText.SetSimpleColumn(phrase, X1, Y1, X2, Y2, ifont, 0)
         ColumnText.Go()
@@ -535,7 +535,7 @@ Err_POT:
     ''' drawn with the EUDC font and the rest with normalFont. The range ends below U+F1F0 for
     ''' family names starting "FUJ", and at U+F900 inclusive otherwise.
     ''' </summary>
-    Function CreatePhrase(ByVal s As String, ByVal normalFont As iTextSharp.text.Font, ByVal eudcFont As iTextSharp.text.Font, ByVal iCol As Color) As _
+    Function CreatePhrase(ByVal s As String, ByVal normalFont As iTextSharp.text.Font, ByVal eudcFont As iTextSharp.text.Font, ByVal iCol As BaseColor) As _
       iTextSharp.text.Phrase
         'Phraseのインスタンス作成
         Dim pr As New iTextSharp.text.Phrase
@@ -638,7 +638,7 @@ Err_POT:
 
         ' iTextSharp.text.pdf.PdfWriter オブジェクトの生成
 
-        Ff = Mid(csvFile, csvFile.LastIndexOf("\") + 2)
+        Ff = Mid(csvFile, csvFile.LastIndexOfAny("\/".ToCharArray) + 2)
         ' The output name is the CSV name with its last three characters replaced, so
         ' "C:\in\a.csv" gives "a.pdf". This assumes a three-character extension.
         Ff = iLeft(Ff, Ff.Length - 3) & "pdf"
@@ -766,10 +766,10 @@ Err_POT:
                         文字 = bNai(固定文字, i)
                         ColumnText = New ColumnText(PdfContentByte)
                         ' Prefixing "0" turns an empty size or gap into 0.
-                        SET文字(文字, "0" & bNai(文字サイズ, i), Nbf(B), IIf(bNai(色, i) <> "" And bNai(色, i) <> "0", iTextSharp.text.Color.RED, iTextSharp.text.Color.BLACK), ColumnText, bNai(X始, i), CInt(bNai(Y始, i)) - CInt("0" & bNai(間隔, i)) * B2, bNai(X終, i), CInt(bNai(Y終, i)) - CInt("0" & bNai(間隔, i)) * B2, P1)
+                        SET文字(文字, "0" & bNai(文字サイズ, i), Nbf(B), IIf(bNai(色, i) <> "" And bNai(色, i) <> "0", iTextSharp.text.BaseColor.Red, iTextSharp.text.BaseColor.Black), ColumnText, bNai(X始, i), CInt(bNai(Y始, i)) - CInt("0" & bNai(間隔, i)) * B2, bNai(X終, i), CInt(bNai(Y終, i)) - CInt("0" & bNai(間隔, i)) * B2, P1)
                     Next
                 Case "絵"    '　絵の処理
-                    img = iTextSharp.text.Image.GetInstance(bNai(ファイル名, i))
+                    img = iTextSharp.text.Image.GetInstance(IO.Path.GetFullPath(bNai(ファイル名, i)))
                     ' Y values were flipped, so Y終 lies below Y始 and the height is negated.
                     img.ScaleToFit(CInt(bNai(X終, i)) - CInt(bNai(X始, i)), (CInt(bNai(Y終, i)) - CInt(bNai(Y始, i))) * -1)
                     img.SetAbsolutePosition(CInt(bNai(X始, i)), CInt(bNai(Y始, i)))
@@ -829,7 +829,7 @@ Err_POT:
                     文字 = bNai(記号前, i) & 文字 & bNai(記号後, i)
                 End If
 
-                SET文字(文字, "0" & bNai(文字サイズ, i), Nbf(B2), IIf(bNai(色, i) <> "" And bNai(色, i) <> "0", iTextSharp.text.Color.RED, iTextSharp.text.Color.BLACK), ColumnText, bNai(X始, i), bNai(Y始, i), bNai(X終, i), bNai(Y終, i), P1)
+                SET文字(文字, "0" & bNai(文字サイズ, i), Nbf(B2), IIf(bNai(色, i) <> "" And bNai(色, i) <> "0", iTextSharp.text.BaseColor.Red, iTextSharp.text.BaseColor.Black), ColumnText, bNai(X始, i), bNai(Y始, i), bNai(X終, i), bNai(Y終, i), P1)
             ElseIf B(0) = "Z" AndAlso (bNai(0, i) = "CSV-Z" Or bNai(0, i) = "CSV-ZB" Or bNai(0, i) = "CSV-ZC") Then
                 For B2 = 0 To 20
                     If bNai(フォント名, i) = bFont(0, B2) Then Exit For
@@ -864,7 +864,7 @@ Err_POT:
                     文字 = bNai(記号前, i) & 文字 & bNai(記号後, i)
                 End If
 
-                SET文字(文字, "0" & bNai(文字サイズ, i), Nbf(B2), IIf(bNai(色, i) <> "" And bNai(色, i) <> "0", iTextSharp.text.Color.RED, iTextSharp.text.Color.BLACK), ColumnText, bNai(X始, i), CInt(bNai(Y始, i)) - CInt("0" & bNai(間隔, i)) * Y, bNai(X終, i), CInt(bNai(Y終, i)) - CInt("0" & bNai(間隔, i)) * Y, P1)
+                SET文字(文字, "0" & bNai(文字サイズ, i), Nbf(B2), IIf(bNai(色, i) <> "" And bNai(色, i) <> "0", iTextSharp.text.BaseColor.Red, iTextSharp.text.BaseColor.Black), ColumnText, bNai(X始, i), CInt(bNai(Y始, i)) - CInt("0" & bNai(間隔, i)) * Y, bNai(X終, i), CInt(bNai(Y終, i)) - CInt("0" & bNai(間隔, i)) * Y, P1)
             ElseIf B(0) = "Z" AndAlso bNai(0, i) = "CSV-Z絵" Then
                 '   絵処理
                 文字 = B(CInt(bNai(CSV位置, i)))
@@ -872,7 +872,7 @@ Err_POT:
                 If 文字 = "" Then
                 ElseIf Not IO.File.Exists(文字) Then
                 Else
-                    img = iTextSharp.text.Image.GetInstance(文字)
+                    img = iTextSharp.text.Image.GetInstance(IO.Path.GetFullPath(文字))
                     img.ScaleToFit(CInt(bNai(X終, i)) - CInt(bNai(X始, i)), (CInt(bNai(Y終, i)) - CInt(bNai(Y始, i))) * -1)
                     img.SetAbsolutePosition(CInt(bNai(X始, i)), CInt(bNai(Y始, i)) - CInt("0" & bNai(間隔, i)) * Y)
                     PdfContentByte.AddImage(img)
