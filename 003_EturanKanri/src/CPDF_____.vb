@@ -46,6 +46,10 @@ Friend Class C名簿データ
                 (_表示方法_11条 = "2" AndAlso FieldValue("_11条") = enm該当._該当.ToString("d"))
 
     End Function
+    Friend Overloads Function FieldValue(ByVal enm項目 As 名簿データ.Enm項目) As String
+        Return FieldValue(名簿データ.列名(enm項目))
+    End Function
+
     Friend Overrides Sub MoveFirst()
         MyBase.MoveFirst()
 

@@ -1,7 +1,7 @@
 Imports iClassLibrary.icom_Win
 
 Partial Friend Class CPDF_base
-    Implements IDirect2
+    Inherits IDirect2
 
     Friend 行政区コード As String
     Friend 行政区名 As String
@@ -58,21 +58,21 @@ Partial Friend Class CPDF_base
     ''' <summary>
     ''' This does nothing here; each report subclass writes its own header and footer columns.
     ''' </summary>
-    Friend Overridable Sub SetHeaderFooter(pPageNo As String) Implements IDirect2.SetHeaderFooter
+    Friend Overridable Sub SetHeaderFooter(pPageNo As String)
 
     End Sub
 
 #End Region
 
 #Region "----- pDetail -----"
-    Friend Overridable Sub SetDetail(Optional pRow As Integer = 0, Optional pIs空白表示 As Boolean = False) Implements IDirect2.SetDetail
+    Friend Overridable Sub SetDetail(Optional pRow As Integer = 0, Optional pIs空白表示 As Boolean = False)
 
     End Sub
 
 #End Region
 
 
-    Friend ReadOnly Property CsvFileName(Optional pID As String = "", Optional pFileSeqNo As Integer = 0) As String
+    Default Friend ReadOnly Property 取得Cvs名(pID As String, Optional pFileSeqNo As Integer = 0) As String
         Get
             Dim str連番ファイル編 As String = ""
             ' A sequence suffix is added only when nonzero, e.g. 3 gives "_003". The timestamp is
@@ -80,7 +80,7 @@ Partial Friend Class CPDF_base
             If pFileSeqNo <> 0 Then
                 str連番ファイル編 = pFileSeqNo.ToString("_000")
             End If
-            CsvFileName = pID & "_" & 帳票名 & "_" & Me.行政区名 & str連番ファイル編 & Now.ToString("_yyyyMMddHHmmss") & ".csv"
+            取得Cvs名 = pID & "_" & 帳票名 & "_" & Me.行政区名 & str連番ファイル編 & Now.ToString("_yyyyMMddHHmmss") & ".csv"
         End Get
     End Property
 

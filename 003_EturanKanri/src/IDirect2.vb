@@ -16,6 +16,12 @@ Public Class IDirect2
     Private _pathToCreateCsv As String
     Private csvFile As StreamWriterEx
     Private csvList As New List(Of String)
+    Private csvPdfFolder As New Dictionary(Of String, String)
+    Private headerWritten As Boolean
+    ''' <summary>
+    ''' 「設計」フォルダにある設計書(xlsx)の名前。CreatePDF(Boolean) が使う。
+    ''' </summary>
+    Friend Property FileDesign As String
 
     ''' <summary>
     ''' A CSV still open is closed here without pEND and is not listed.
@@ -87,8 +93,16 @@ Public Class IDirect2
         csvFile = New StreamWriterEx(_pathToCreateCsv, pCsvFilename)
         ' Each line reaches the file as written, so lines written before a failure are kept.
         csvFile.AutoFlush = True
+        headerWritten = False
         ' pOPEN is always the first line, and CloseCsv writes pEND last.
         csvFile.WriteLine("pOPEN")
+    End Sub
+    ''' <summary>
+    ''' CSVファイルのオープン。そのCSVから作るPDFの移動先も覚える(空ならCreatePDFの移動先)。
+    ''' </summary>
+    Friend Sub OpenCsv(pCsvFilename As String, pPathToPdf As String)
+        OpenCsv(pCsvFilename)
+        csvPdfFolder(Path.GetFileNameWithoutExtension(pCsvFilename)) = pPathToPdf
     End Sub
     ''' <summary>
     ''' CSVファイルのクローズ
@@ -110,6 +124,13 @@ Public Class IDirect2
     ''' <param name="pNewPage">改ページを行う場合True</param>
     Friend Sub OutputCsvHeaderFooter(pData As List(Of String), Optional pNewPage As Boolean = True)
         WiteLineData(pData, pNewPage, "C")
+    End Sub
+    ''' <summary>
+    ''' CSVデータの出力 先頭に"C,"を付加。ファイルの最初のもの以外は改ページする。
+    ''' </summary>
+    Friend Sub OutputCsvHeaderFooterAuto(pData As List(Of String))
+        OutputCsvHeaderFooter(pData, headerWritten)
+        headerWritten = True
     End Sub
     ''' <summary>
     ''' CSVデータの出力 先頭に"Z,"を付加
@@ -136,7 +157,8 @@ Public Class IDirect2
     ''' </summary>
     ''' <param name="pathDesignFile">設計書エクセルのフルパス</param>
     ''' <param name="pathToCreatePdf">作成したPDFの移動先フルパス</param>
-    Friend Sub CreatePDF(pathDesignFile As String, pathToCreatePdf As String)
+    ''' <param name="pToOneFolder">Falseなら、OpenCsvで移動先を渡したCSVのPDFはその移動先へ</param>
+    Friend Sub CreatePDF(pathDesignFile As String, pathToCreatePdf As String, Optional pToOneFolder As Boolean = True)
         Dim stp As String = ""
         Dim p As Process = Nothing
         Try
@@ -162,13 +184,19 @@ Public Class IDirect2
             p.WaitForExit()
 
             stp = "作成したPDFファイルの移動"
-            movePdf(pathToCreatePdf)
+            movePdf(pathToCreatePdf, pToOneFolder)
         Catch ex As Exception
             Throw New Exception(stp & "でエラーが発生しました。" & vbNewLine & ex.Message, ex)
         Finally
             ' Releases the process handle even when a step throws.
             If Not p Is Nothing Then p.Close()
         End Try
+    End Sub
+    ''' <summary>
+    ''' FileDesignの設計書でPDFを作り、PathToCreatePdfへ(pToOneFolderがFalseならCSVごとの移動先へ)移す。
+    ''' </summary>
+    Friend Sub CreatePDF(pToOneFolder As Boolean)
+        CreatePDF(Path.Combine(_pathIDirect2, "設計", FileDesign), _PathToCreatePdf, pToOneFolder)
     End Sub
     Private Sub movePdf2(pPathTo As String)
         Dim filepath_to As String
@@ -182,10 +210,15 @@ Public Class IDirect2
     ''' Moves every top-level PDF in 作成, including any left from earlier runs. The target is deleted
     ''' first because File.Move fails on an existing file, and the target folder must exist.
     ''' </summary>
-    Private Sub movePdf(pPathTo As String)
+    Private Sub movePdf(pPathTo As String, pToOneFolder As Boolean)
         Dim filepath_to As String
+        Dim folder As String
         For Each filepath_from In Directory.GetFiles(Path.Combine(_pathIDirect2, subFolderCreate), "*.pdf", System.IO.SearchOption.TopDirectoryOnly)
-            filepath_to = Path.Combine(pPathTo, Path.GetFileName(filepath_from))
+            folder = ""
+            If Not pToOneFolder Then csvPdfFolder.TryGetValue(Path.GetFileNameWithoutExtension(filepath_from), folder)
+            If String.IsNullOrEmpty(folder) Then folder = pPathTo
+            Directory.CreateDirectory(folder)
+            filepath_to = Path.Combine(folder, Path.GetFileName(filepath_from))
             File.Delete(filepath_to)
             File.Move(filepath_from, filepath_to)
         Next

@@ -299,7 +299,7 @@ Partial Public Class frm閲覧名簿抄本出力
         int出力 = 0
 
         Dim str開始時間 As String = Now.ToString("hh:mm:ss ff")
-        Dim obj均等 As New 均等(obj抽出.該当件数, obj抽出.出力件数)
+        Dim obj均等 As New C均等(obj抽出.該当件数, obj抽出.出力件数)
 
         dgv名簿.Rows.Clear()
 
@@ -422,14 +422,15 @@ Partial Public Class frm閲覧名簿抄本出力
 
         strSX &= " FROM"
 
+        mCom = New CIdo(opt名簿区分_通常選挙.Checked)
         TbWk &= "(SELECT"
         TbWk &= " *"
 
-        TbWk &= ", " & mCom.StateSql(common.enmState._DV該当, "_DV") _
-                      & ", " & mCom.StateSql(common.enmState._11条該当, "_11条") _
-                      & ", " & mCom.StateSql(common.enmState._死亡該当, "_死亡者") _
-                      & ", " & mCom.StateSql(common.enmState._抹消者該当, "_抹消者") _
-                      & ", " & mCom.StateSql(common.enmState._転出者該当, "_転出者")
+        TbWk &= ", " & mCom.SqlField該当有無(CIdo.enmState._DV該当, "_DV") _
+                      & ", " & mCom.SqlField該当有無(CIdo.enmState._11条該当, "_11条") _
+                      & ", " & mCom.SqlField該当有無(CIdo.enmState._死亡該当, "_死亡者") _
+                      & ", " & mCom.SqlField該当有無(CIdo.enmState._抹消者該当, "_抹消者") _
+                      & ", " & mCom.SqlField該当有無(CIdo.enmState._転出者該当, "_転出者")
 
         TbWk &= " FROM " & str台帳
         TbWk &= ") as d"
@@ -462,13 +463,13 @@ Partial Public Class frm閲覧名簿抄本出力
         strWX &= getStateCondition("_11条", obj選挙人台帳.抽出条件_11条, mobj閲覧申出データ.閲覧方法CD)
 
         If obj選挙人台帳.抽出条件_抹消者 = "0" Then
-            strWX &= " AND _抹消者 = " & (common.enm該当._非該当).ToString("d")
+            strWX &= " AND _抹消者 = " & (enm該当._非該当).ToString("d")
         End If
         If obj選挙人台帳.抽出条件_死亡者 = "0" Then
-            strWX &= " AND _死亡者 = " & (common.enm該当._非該当).ToString("d")
+            strWX &= " AND _死亡者 = " & (enm該当._非該当).ToString("d")
         End If
         If obj選挙人台帳.抽出条件_転出者 = "0" Then
-            strWX &= " AND _転出者 = " & (common.enm該当._非該当).ToString("d")
+            strWX &= " AND _転出者 = " & (enm該当._非該当).ToString("d")
         End If
         strWhere = getWhere(obj選挙人台帳)
         If strWhere <> "" Then

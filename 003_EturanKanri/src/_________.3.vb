@@ -48,6 +48,10 @@ Friend Class C帳票_閲覧名簿抄本
     Private mLineCountPerPage As Integer = mLineCountHeader + mLineCountFooter + mLineCountDetail
     Private m抽出 As C抄本抽出
 
+    Friend Sub New(Optional ByVal pIs通常選挙 As Boolean = True)
+        Me.Is通常選挙 = pIs通常選挙
+    End Sub
+
 #End Region
 
 #Region "プロパティ"

@@ -18,8 +18,8 @@ Partial Public Class frm個別受付
 
     Inherits EturanKanri.frm受付系画面ベース
 
-    Private mSupplyWayNecessary As Boolean = False
-    Private mSupplyWaySaved As Boolean = False
+    Protected mSupplyWayNecessary As Boolean = False
+    Protected mSupplyWaySaved As Boolean = False
 
     Friend WithEvents lblAcceptDate As New System.Windows.Forms.Label
     Friend WithEvents lblDecline As New EturanKanri.LabelNoClear

@@ -238,7 +238,7 @@ Partial Public Class frm個別受付
     ''' <summary>
     ''' 検索関連コントロール上のキーダウン [Enter時には検索を実施]
     ''' </summary>
-    Private Sub SearchControl_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub SearchControl_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtBarcode.KeyDown, txtPersonNameKana.KeyDown, txtPersonBD.KeyDown
         Select Case e.KeyData
             Case Keys.Enter
                 ' Enter in the barcode box searches at once. Enter in any other search field goes

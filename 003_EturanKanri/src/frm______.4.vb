@@ -10,7 +10,7 @@ Public Class frm返戻一括更新
 
     Private mFormMode As 返戻一括画面モード
 
-    Friend Sub New(ByRef enmMode As 返戻一括画面モード)
+    Friend Sub New(Optional ByRef enmMode As 返戻一括画面モード = 返戻一括画面モード.返戻)
         MyBase.New()
 
         ' この呼び出しは、Windows フォーム デザイナで必要です。

@@ -398,7 +398,7 @@ Partial Public Class frm使用者閲覧ログ
     Private Sub btn_公表帳表_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_公表帳表.Click
         メモ.fBUF1 = txt日付開始.Text
         メモ.fBUF2 = txt日付終了.Text
-        Dim fom As New frm_公表用帳表
+        Dim fom As New frm公表用帳表
         Call ScreenOpen(fom, Me)
         メモ.fBUF1 = ""
         メモ.fBUF2 = ""

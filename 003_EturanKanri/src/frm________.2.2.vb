@@ -30,7 +30,7 @@ Partial Public Class frm閲覧名簿抄本出力
 		' Adds the 非該当 restriction for state "0", or for state "2" with method "01"; otherwise it
 		' returns an empty string.
 		If strState = "0" OrElse (strState = "2" AndAlso str閲覧方法CD = "01") Then
-			strSql &= " AND " & strField & " = " & CInt(common.enm該当._非該当).ToString("d")
+			strSql &= " AND " & strField & " = " & CInt(enm該当._非該当).ToString("d")
 		End If
 
 		Return strSql
@@ -874,6 +874,211 @@ Partial Public Class frm閲覧名簿抄本出力
 			opt抽出条件_カナ氏名.Checked = True
 		End If
 	End Sub
+
+#Region " 画面・検索 "
+
+	Private Sub frm閲覧名簿抄本出力_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+		Dim strメッセージ As String = ""
+
+		mobj閲覧申出管理 = New C閲覧申出管理(gobjユーザー.ユーザー区分2)
+		mobj詳細設定管理 = New C詳細設定管理
+		txt登録番号.Text = mdl2019.表示用登録番号(申請日, 申請連番)
+		my一覧クリア()
+
+		マウスポインタ設定(True)
+		cmd検索.Enabled = 閲覧申出情報取得(申請日, 申請連番, strメッセージ) AndAlso 詳細設定表示(strメッセージ)
+		If cmd検索.Enabled Then
+			画面初期設定(mobj閲覧申出データ.閲覧方法CD)
+		End If
+		マウスポインタ設定(False)
+
+		If Not cmd検索.Enabled Then
+			メッセージ表示_エラー(strメッセージ, "")
+		End If
+	End Sub
+
+	' Same as frm出力_閲覧名簿抄本: the extract for an application is searched at once, except for
+	' the personal method "02", whose conditions are typed in first.
+	Private Sub frm閲覧名簿抄本出力_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
+		If cmd検索.Enabled AndAlso mobj閲覧申出データ.閲覧方法CD <> "02" Then
+			cmd検索.PerformClick()
+		End If
+	End Sub
+
+	' Like frm名簿_名簿抄本出力, the form itself takes a click without doing anything.
+	Private Sub frm閲覧名簿抄本出力_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Click
+	End Sub
+
+	''' <summary>
+	''' 閲覧方法 "02"(個人)は個人の抽出条件を、それ以外は抄本の抽出条件を申出の閲覧範囲で表示する。
+	''' </summary>
+	Private Sub 画面初期設定(ByVal str閲覧方法CD As String)
+		Dim pnl表示 As Panel = pnl抄本
+		Dim pnl非表示 As Panel = pnl個人
+
+		opt抽出人数_限定なし.Checked = True
+		If str閲覧方法CD = "02" Then
+			opt抽出方式_個人.Checked = True
+			pnl表示 = pnl個人
+			pnl非表示 = pnl抄本
+		Else
+			opt抽出方式_抄本.Checked = True
+			pnl抄本.Top = pnl個人.Top
+			mobj選択閲覧範囲_投票区 = mobj閲覧申出データ.閲覧範囲_投票区
+			mobj選択閲覧範囲_町丁目 = mobj閲覧申出データ.閲覧範囲_町丁目
+			chk閲覧対象者全部.Checked = True
+			chk抹消者を除く.Checked = True
+		End If
+		pnl表示.Visible = True
+		pnl非表示.Visible = False
+		pnl一覧.Top = pnl表示.Top + pnl表示.Height
+	End Sub
+
+	Private Sub cmd検索_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd検索.Click
+		Dim pCtrl As Control = Nothing
+
+		my一覧クリア()
+		clearErr(Me)
+
+		mobj選挙人台帳 = 検索条件取得(pCtrl)
+		If pCtrl IsNot Nothing Then
+			pCtrl.Select()
+			メッセージ表示_警告("検索条件の入力を確認してください。", "")
+			Exit Sub
+		End If
+
+		m抽出 = 検索実行(mobj閲覧申出データ.行政区CD, mobj選挙人台帳)
+		If m抽出.HasRow Then
+			検索結果表示(m抽出)
+			cmdプレビュー.Enabled = True
+			cmdPDF出力.Enabled = True
+		End If
+		マウスポインタ設定(False)
+	End Sub
+
+	''' <summary>
+	''' 画面の抽出条件を選挙人台帳の検索条件にする。入力の足りない欄は赤くし、最初の欄を pCtrl に返す。
+	''' </summary>
+	Private Function 検索条件取得(ByRef pCtrl As Control) As C選挙人台帳管理.st選挙人台帳
+		Dim obj As New C選挙人台帳管理.st選挙人台帳
+
+		obj.抽出条件_DV = mobj詳細設定管理.表示方法_ＤＶ
+		obj.抽出条件_11条 = mobj詳細設定管理.表示方法_１１条
+
+		If opt抽出方式_個人.Checked Then
+			If chk同一世帯.Checked Then obj.抽出条件_同一世帯の登録者 = "1"
+			If opt抽出条件_住民コード.Checked Then
+				obj.個人番号 = 必須入力(txt住民コード, pCtrl)
+			ElseIf txtカナ氏名.Text.Trim = "" AndAlso txt生年月日_個人.Text.Trim = "" Then
+				必須入力(txtカナ氏名, pCtrl)
+			Else
+				If txtカナ氏名.Text.Trim <> "" Then obj.カナ氏名 = txtカナ氏名.Text.Trim
+				If txt生年月日_個人.Text.Trim <> "" Then obj.生年月日 = txt生年月日_個人.Text.Trim
+			End If
+			Return obj
+		End If
+
+		If chk閲覧対象者全部.Checked Then
+			obj.投票区_複数 = Getカンマ区切り閲覧範囲(mobj閲覧申出データ.閲覧範囲_投票区)
+			obj.町丁字コード_複数 = Getカンマ区切り閲覧範囲(mobj閲覧申出データ.閲覧範囲_町丁目)
+		Else
+			obj.投票区_複数 = Getカンマ区切り閲覧範囲(mobj選択閲覧範囲_投票区)
+			obj.町丁字コード_複数 = Getカンマ区切り閲覧範囲(mobj選択閲覧範囲_町丁目)
+			If obj.投票区_複数 Is Nothing AndAlso obj.町丁字コード_複数 Is Nothing Then
+				cmd投票区.ForeColor = Color.Red
+				cmd町丁目.ForeColor = Color.Red
+				pCtrl = cmd投票区
+			End If
+		End If
+		If opt生年月日_限定あり.Checked Then
+			obj.生年月日from = frm出力_閲覧名簿抄本.dateToSearch(txt生年月日From.Text, True)
+			obj.生年月日to = frm出力_閲覧名簿抄本.dateToSearch(txt生年月日To.Text, False)
+			If obj.生年月日from Is Nothing AndAlso obj.生年月日to Is Nothing Then 必須入力(txt生年月日From, pCtrl)
+		End If
+		If opt性別_男性のみ.Checked Then obj.性別 = "1"
+		If opt性別_女性のみ.Checked Then obj.性別 = "2"
+		If chk抹消者を除く.Checked Then obj.抽出条件_抹消者 = "0"
+		If chk死亡者を除く.Checked Then obj.抽出条件_死亡者 = "0"
+		If chk転出者を除く.Checked Then obj.抽出条件_転出者 = "0"
+		If chk初めて.Checked Then obj.抽出条件_初めて名簿に載った人 = "1"
+		If opt抽出人数_限定あり.Checked Then
+			obj.出力件数 = CInt(Val(必須入力(txt抽出人数, pCtrl)))
+			If chk抽出開始位置指定.Checked Then
+				obj.出力開始ページ = CInt(Val(必須入力(txt抽出開始ページ, pCtrl)))
+				obj.出力開始行 = CInt(Val(txt抽出開始行.Text))
+			End If
+		End If
+		Return obj
+	End Function
+
+	''' <summary>空白なら欄を赤くして(最初の欄を pCtrl に返して) Nothing を返す。</summary>
+	Private Function 必須入力(ByVal txt As TextBox, ByRef pCtrl As Control) As String
+		If txt.Text.Trim <> "" Then Return txt.Text.Trim
+		txt.BackColor = Color.Red
+		If pCtrl Is Nothing Then pCtrl = txt
+		Return Nothing
+	End Function
+
+	''' <summary>赤くした入力欄・ボタンを元に戻す。</summary>
+	Private Sub clearErr(ByVal p As Control)
+		For Each c As Control In p.Controls
+			If TypeOf c Is Panel Then
+				clearErr(c)
+			ElseIf TypeOf c Is TextBox AndAlso c.BackColor = Color.Red Then
+				c.BackColor = SystemColors.Window
+			ElseIf TypeOf c Is Button AndAlso c.ForeColor = Color.Red Then
+				c.ForeColor = SystemColors.ControlText
+			End If
+		Next
+	End Sub
+
+	''' <summary>入力された欄の選択肢をオンにする。</summary>
+	Private Sub ChangeOpt(ByVal txt As TextBox, ByVal opt As RadioButton)
+		If txt.Text.Trim <> "" Then
+			opt.Checked = True
+		End If
+	End Sub
+
+	''' <summary>一覧を空にし、検索するまで出力できないようにする。</summary>
+	Private Sub my一覧クリア()
+		dgv名簿.Rows.Clear()
+		txt抽出結果人数.Text = ""
+		cmdプレビュー.Enabled = False
+		cmdPDF出力.Enabled = False
+	End Sub
+
+	Private Sub cmd範囲_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd投票区.Click, cmd町丁目.Click
+		Dim bln投票区 As Boolean = sender Is cmd投票区
+
+		Using f As New frm表示範囲選択
+			f.行政区CD = mobj閲覧申出データ.行政区CD
+			f.入力可 = True
+			f.閲覧済 = False
+			f.閲覧範囲選択区分 = If(bln投票区, C閲覧申出管理.範囲区分_投票区, C閲覧申出管理.範囲区分_町丁目)
+			f.閲覧範囲情報 = If(bln投票区, mobj選択閲覧範囲_投票区, mobj選択閲覧範囲_町丁目)
+			If f.ShowDialog() = DialogResult.OK Then
+				If bln投票区 Then mobj選択閲覧範囲_投票区 = f.閲覧範囲情報 Else mobj選択閲覧範囲_町丁目 = f.閲覧範囲情報
+				DirectCast(sender, Button).BackColor = If(f.閲覧範囲情報.Length = 0, 正常背景色, 選択背景色)
+			End If
+		End Using
+	End Sub
+
+	Private Sub txt数値欄_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txt抽出人数.KeyPress, txt抽出開始ページ.KeyPress, txt抽出開始行.KeyPress
+		If Not 数字フィールド入力チェック(e.KeyChar) Then
+			e.Handled = True
+		End If
+	End Sub
+
+	Private Sub txt生年月日_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txt生年月日From.TextChanged, txt生年月日To.TextChanged
+		ChangeOpt(DirectCast(sender, TextBox), opt生年月日_限定あり)
+	End Sub
+
+	Private Sub txt日付_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt生年月日From.Validating, txt生年月日To.Validating, txt生年月日_個人.Validating
+		Dim ctrl As TextBox = DirectCast(sender, TextBox)
+		ctrl.Text = 日付和暦変換(ctrl.Text)
+	End Sub
+
+#End Region
 End Class
 
 Class C抄本抽出

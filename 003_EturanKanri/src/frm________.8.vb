@@ -90,7 +90,7 @@ Partial Public Class frm閲覧名簿抄本出力
 #End Region
 
     Private mobj閲覧申出管理 As C閲覧申出管理
-    Private mCom As New common
+    Private mCom As CIdo
 
     ''' <summary>
     ''' The WithEvents controls are Nothing until InitializeComponent runs, so no control may be

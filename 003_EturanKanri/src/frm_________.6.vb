@@ -288,7 +288,7 @@ Partial Public Class frm名簿データ個別更新
                     End If
 
                     '受付履歴への登録
-                    mBool = gobjHistory.BatchTargetSaveProvision(gSystemMode, mDatKokuseki, mDatFamilyCode, History.HistoryElement.HistoryAction.UPDATE)
+                    mBool = gobjHistory.BatchTargetSaveProvision(gSystemMode, mDatKokuseki, mDatFamilyCode, HistoryAction.UPDATE)
                     ' When this check fails, the UPDATE above has already run. This method undoes
                     ' neither that UPDATE nor rows written earlier.
                     If mBool = False Then

@@ -1,3 +1,5 @@
+Imports iClassLibrary
+
 Public Class frm使用者閲覧詳細ログ
     Inherits EturanKanri.frmベース
 

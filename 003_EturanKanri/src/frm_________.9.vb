@@ -111,7 +111,7 @@ Public Class frm出力_閲覧名簿抄本
             Call メッセージ表示_エラー(strエラーメッセージ, "")
         End If
 
-        If gActSaveDir.TryGetValue(mobj閲覧申出データ.行政区CD, gobjユーザー.PDF保存Dir) Then
+        If gActSaveDir.TryGetValue(If(mobj閲覧申出データ.行政区CD, ""), gobjユーザー.PDF保存Dir) Then
         End If
     End Sub
 

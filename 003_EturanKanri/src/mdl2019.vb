@@ -36,6 +36,9 @@ Module mdl2019
         検索
         プレビュー
         PDF出力
+        名簿一覧データ抽出
+        名簿一覧破棄
+        名簿一覧
     End Enum
     Public Enum m名簿種別
         通常選挙
@@ -330,5 +333,125 @@ EXIT_SUB:
     Friend Function 表示用登録番号(ByVal str申請日 As String, ByVal 申請連番 As String) As String
         Return str申請日 & "-" & 申請連番
     End Function
+
+#Region "台帳・出力先・出力記録"
+    ''' <summary>台帳の状態フィールド(_DV、_11条 など)の値</summary>
+    Public Enum enm該当
+        _非該当 = 0
+        _該当 = 1
+    End Enum
+
+    Public Enum 帳票分類Old
+        選挙人名簿
+        名簿抄本
+    End Enum
+
+    ''' <summary>台帳DB番号の台帳DB名(表名の前に付ける。例 名簿閲覧_台帳1.dbo.)</summary>
+    Friend Function 台帳DB名(ByVal int台帳ＤＢ番号 As Integer) As String
+        Dim obj As New C選挙人台帳管理
+        Return obj(int台帳ＤＢ番号)
+    End Function
+
+    ''' <summary>iDirect2.exe のあるフォルダ(実行ファイルのフォルダの iDirect2)</summary>
+    Friend Function PathIDirect2Installed() As String
+        Return IO.Path.Combine(Application.StartupPath, "iDirect2")
+    End Function
+
+    ''' <summary>
+    ''' PDF の出力先。blnToUserDir なら利用者の保存先(担当行政区のファイル保存先)、
+    ''' そうでなければ(無いときも)設定ファイル [PDF] PdfFolder、それも無ければ実行ファイルのフォルダ。
+    ''' </summary>
+    Friend Function PathToOutputPDF(ByVal blnToUserDir As Boolean) As String
+        Dim strPath As String = String.Empty
+        If blnToUserDir Then strPath = gobjユーザー.PDF保存Dir
+        If String.IsNullOrEmpty(strPath) Then gobjIni情報.取得("PDF", "PdfFolder", strPath)
+        If String.IsNullOrEmpty(strPath) Then strPath = Application.StartupPath
+        Return strPath
+    End Function
+
+    ''' <summary>
+    ''' PDF(CSV)1ファイルに入れる頁の数。設定ファイル [PDF一覧表行数] の 帳票分類名 の値、無ければ区切らない(Integer.MaxValue)。
+    ''' </summary>
+    Friend Function PDF一覧表行数(ByVal p帳票分類 As 帳票分類Old) As Integer
+        Return 設定行数("PDF一覧表行数", p帳票分類)
+    End Function
+
+    ''' <summary>PDF一覧表行数 と同じ。設定ファイルの [PDF帳票行数] から読む。</summary>
+    Friend Function PDF帳票行数(ByVal p帳票分類 As 帳票分類Old) As Integer
+        Return 設定行数("PDF帳票行数", p帳票分類)
+    End Function
+
+    Private Function 設定行数(ByVal strSection As String, ByVal p帳票分類 As 帳票分類Old) As Integer
+        Dim int行数 As Integer
+        If Integer.TryParse(gobjIni情報.値(strSection, p帳票分類.ToString), int行数) AndAlso int行数 > 0 Then Return int行数
+        Return Integer.MaxValue
+    End Function
+
+    ''' <summary>出力記録(画面名・処理・抽出クエリ)を登録する。失敗したら strエラー内容 に理由を返す。</summary>
+    Friend Function 出力記録登録(ByVal str画面名 As String, ByVal pProcess As enmProcess, ByVal w抽出 As C抽出データ, ByRef strエラー内容 As String) As Boolean
+        Dim obj As New C出力記録管理
+        Dim st As New C出力記録管理.st出力記録
+        st.出力画面名 = str画面名
+        st.出力処理CD = pProcess.ToString("d")
+        st.抽出クエリ = w抽出.抽出クエリ
+        If obj.登録(st) Then Return True
+        strエラー内容 = obj.エラー内容
+        Return False
+    End Function
+
+    ''' <summary>項目種別のうち、行政区ごとに項目名を持つもの(町丁目マスタ。キー２が行政区CD)</summary>
+    Friend Function Is行政区別項目種別(ByVal str項目種別 As String) As Boolean
+        Return str項目種別 = "22"
+    End Function
+
+    ''' <summary>
+    ''' 管理区分の項目名を「キー１：翻訳１」で objCBO に設定する(値はキー１)。lstAdd の項目を先に置く。
+    ''' 失敗したら strエラー内容 に理由を返す。
+    ''' </summary>
+    Friend Function 項目名データ取得(ByVal str台帳ＤＢ名 As String, ByVal str管理区分 As String, ByVal str管理区分詳細 As String,
+                              ByVal objCBO As ComboBox, ByRef strエラー内容 As String,
+                              ByVal strKey1 As String, ByVal strKey2 As String, ByVal strKey3 As String,
+                              Optional ByVal lstAdd As List(Of C項目名管理.st項目名) = Nothing) As Boolean
+        Dim objItem As New C項目名管理
+        objItem.対象ＤＢ名 = str台帳ＤＢ名
+        If Not objItem.項目名検索(str管理区分, str管理区分詳細, strKey1, strKey2, strKey3) Then
+            strエラー内容 = objItem.エラー内容
+            Return False
+        End If
+        Dim lstコンボ As New Cコンボアイテム
+        If lstAdd IsNot Nothing Then
+            For Each st As C項目名管理.st項目名 In lstAdd
+                lstコンボ.アイテム追加(st.キー１ & "：" & st.翻訳１, st.キー１)
+            Next
+        End If
+        For i As Integer = 0 To objItem.項目名件数 - 1
+            lstコンボ.アイテム追加(objItem(i).キー１ & "：" & objItem(i).翻訳１, objItem(i).キー１)
+        Next
+        lstコンボ.コンボ設定(objCBO)
+        Return True
+    End Function
+
+    ''' <summary>フォルダを選ばせる。OK なら strフォルダ に入れて True。</summary>
+    Friend Function フォルダ参照(ByRef strフォルダ As String, Optional ByVal strメッセージ As String = "フォルダを指定してください。") As Boolean
+        Using objFolderDialog As New FolderBrowserDialog With {.Description = strメッセージ, .ShowNewFolderButton = True}
+            objFolderDialog.SelectedPath = If(IO.Directory.Exists(strフォルダ), strフォルダ, My.Computer.FileSystem.SpecialDirectories.MyDocuments)
+            If objFolderDialog.ShowDialog() <> DialogResult.OK Then Return False
+            strフォルダ = objFolderDialog.SelectedPath
+        End Using
+        Return True
+    End Function
+
+    ''' <summary>日付を和暦(元号2文字、半角数字)にする: 20231130 → 令和5年11月30日</summary>
+    Function DateFormatKanji2Hankaku(ByVal pDate As String) As String
+        Return iClassLibrary.icom_Win.Day_Conv(pDate, "W")
+    End Function
+
+    ''' <summary>DateFormatKanji1 と同じく元号を1文字にし、区切りで空白を入れる: 20240221 → 令 6. 2.21</summary>
+    Function DateFormatKanji1Space(ByVal pDate As String, ByVal pSep As String) As String
+        Dim day As String = iClassLibrary.icom_Win.Day_Conv(pDate, "W" & pSep)
+        If day Like "[!A-Za-z0-9][!A-Za-z0-9]*" Then day = Left(day, 1) + Mid(day, 3)
+        Return DateFormatSpace(day, pSep)
+    End Function
+#End Region
 
 End Module

@@ -1,0 +1,19 @@
+''' <summary>
+''' 返金完了画面。個別受付の画面で世帯を検索・表示する。
+''' 返金完了の登録の処理はまだ無いため、登録ボタンは使えないままにしている。
+''' </summary>
+Public Class frm返金完了
+    Inherits frm返金系画面ベース
+
+    Protected Overrides Sub InitializeControls()
+        Me.Text &= "　返金完了"
+        Me.btnAccept.Text = "返金" & vbLf & "完了"
+        Me.SetDeclineControl(False)
+        Me.SetRepaymentControl(True)
+    End Sub
+
+    Protected Overrides Sub DoSearch_SetControl()
+        Me.btnAccept.Enabled = False
+    End Sub
+
+End Class
