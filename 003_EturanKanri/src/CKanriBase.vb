@@ -51,9 +51,9 @@ Public Class C管理ベース
         Return CDB.NullToSpace(objValue)
     End Function
 
-    ''' <summary>iClassLibrary(idb_Win)で実行した SQL の後処理。issue 11 で実装する。</summary>
+    ''' <summary>iClassLibrary(idb_Win)で実行した SQL(idb_Win.MySql)を操作の記録としてログに残す。</summary>
     Public Sub ExecOperateForIClassSql(ByVal intCommandTimeout As Integer)
-        Throw New NotImplementedException("ExecOperateForIClassSql")
+        エラーログ書込み(iClassLibrary.idb_Win.MySql, "iClassLibrary SQL")
     End Sub
 
 End Class

@@ -11,6 +11,8 @@ Partial Public Class frm申請書印刷
 #Region "ローカル定数"
 
     Private Const cTitle As String = "申請書印刷"
+    ''' <summary>帳票のフォント(項目名 種別62)</summary>
+    Private mFontName As String = String.Empty
 
 #End Region
 
@@ -385,5 +387,19 @@ Partial Public Class frm申請書印刷
 
     End Sub
 
+    ''' <summary>印刷用データベースの 設定 を、印刷/プレビュー(pFlg)・帳票名(pPrint)・フォントに書き替える。</summary>
+    Private Sub SetPrintSetting(ByVal pFlg As String, ByVal pPrint As String, ByVal strTitle As String)
+        If mdlACPrin.OpenDataBase() = False Then Exit Sub
+        Try
+            gConElect.BeginTrans()
+            gConElect.Execute("DELETE FROM 設定")
+            印刷DB実行("INSERT INTO 設定 (Set1,Set2,Set3) VALUES (?,?,?)", pFlg, pPrint, mFontName)
+            gConElect.CommitTrans()
+        Catch ex As Exception
+            ShowErrorMessageException("印刷情報設定時(MDB)にエラーが発生しました", ex.Message, strTitle, MessageBoxIcon.Error)
+            gConElect.RollbackTrans()
+        End Try
+        CloseDataBase()
+    End Sub
 
 End Class

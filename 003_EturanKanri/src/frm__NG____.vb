@@ -460,7 +460,7 @@ Public Class frm審査NG一括更新
                 メッセージ表示_エラー("登録中にエラーが発生しました。" & gobjDB.エラー内容, "")
             End If
             If bln更新 = True Then
-                bln更新 = gobjHistory.InsertHistoryProvision(gSystemMode, m国籍区分I, lngFamily, HistoryAction.UPDATE)
+                bln更新 = gobjHistory.InsertHistoryProvision(gSystemMode, intKind, lngFamily, HistoryAction.UPDATE)
                 If bln更新 = False Then
                     メッセージ表示_エラー("登録中にエラーが発生しました。" & gobjHistory.ErrorMessage, "")
                 End If

@@ -416,7 +416,7 @@ Private Function UpdateDB(ByRef datAccept As System.DateTime, ByRef datExamine A
         If blnResult Then
             ' The history row is written inside the same transaction, so a failed history
             ' insert also undoes the UPDATE.
-            blnResult = gobjHistory.InsertHistoryProvision(gSystemMode, m国籍区分I, lngFamily, HistoryAction.UPDATE)
+            blnResult = gobjHistory.InsertHistoryProvision(gSystemMode, intKind, lngFamily, HistoryAction.UPDATE)
             If blnResult = False Then
                 メッセージ表示_エラー("登録中にエラーが発生しました。" & gobjHistory.ErrorMessage, "")
             End If

@@ -258,6 +258,7 @@ Public Class frm履歴情報
 
             ' The template is copied into PRTTEMP and edited there, so the template itself is
             ' never modified.
+            Directory.CreateDirectory(Path.GetDirectoryName(strBookPath))
             File.Copy(strTemplatePath, strBookPath, True)
             ' The header cells below read mTargetData and mTargetKind from the last search.
             xls.OpenBook(strBookPath, "")

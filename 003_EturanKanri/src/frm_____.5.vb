@@ -253,6 +253,7 @@ Partial Public Class frm申請書印刷
 		Dim strDispMsg As String
 		Dim intKEY1 As Integer
 
+		Call 印刷テンプレート準備()
 		' A barcode passed in means a single re-print. CSV output and the number selection are
 		' hidden for that case.
 		If pバーコード <> "" Then

@@ -3,10 +3,12 @@ Option Explicit On
 Imports Ekacfg
 Partial Public Class frm申請書印刷
     Inherits EturanKanri.frm受付系画面ベース
+End Class
 
+' 申請書印刷と交付決定書印刷が共に使う
 #Region "明細送付時データ構造"
     '同種同世帯まとめ
-    Private Structure PRINT_DATA
+    Friend Structure PRINT_DATA
 
         Implements IComparable
         Public バーコード As String
@@ -86,6 +88,27 @@ Partial Public Class frm申請書印刷
         Public 国籍区分 As Integer
         Public 審査日時 As Date
 
+        Public 世帯人数 As Integer
+        Public 給付区分 As String
+        Public 審査日 As String
+        Public 振込み日 As String
+        Public 振込予定日 As String
+        Public 金融機関コード As String
+        Public 金融機関名 As String
+        Public 銀行名 As String
+        Public 支店コード As String
+        Public 支店名 As String
+        Public 口座種別コード As String
+        Public 口座種目 As String
+        Public 口座番号 As String
+        Public 口座名義人 As String
+        Public 氏名カナ() As String
+        Public 続柄コード() As String
+        Public 続柄名() As String
+        Public 給付額区分() As Integer
+        Public 辞退フラグ() As Integer
+        Public 消除フラグ() As Integer
+
         ''' <summary>
         ''' Records order by the ソート string alone. obj must be a PRINT_DATA, and ソート must be set on
         ''' this record, because calling CompareTo on a Nothing string throws
@@ -93,11 +116,11 @@ Partial Public Class frm申請書印刷
         ''' </summary>
         Public Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
             'Xのソート条件を記述する
-            Return Me.ソート.CompareTo(DirectCast(obj, frm申請書印刷.PRINT_DATA).ソート)
+            Return Me.ソート.CompareTo(DirectCast(obj, PRINT_DATA).ソート)
         End Function
     End Structure
 
-    Private Structure FUBI_DATA
+    Friend Structure FUBI_DATA
         Public 状態フラグ As Integer        ' 0:不備データ 1:次回給付 
         Public 不備理由 As Integer
         Public 不備理由内容 As String
@@ -105,7 +128,7 @@ Partial Public Class frm申請書印刷
     End Structure
 
     '自治体データ構造
-    Private Structure JITITAI_DATA
+    Friend Structure JITITAI_DATA
         Public 市区町村名 As String
         Public 市区町村長氏名 As String
         Public 市区町村長役職 As String
@@ -114,7 +137,7 @@ Partial Public Class frm申請書印刷
         Public 問合せ先電話 As String
         Public 市区町村コード As String
     End Structure
-    Private Structure KYUUFU_DATA
+    Friend Structure KYUUFU_DATA
 
         Public 種別コード As Integer
         Public 国籍区分 As Integer
@@ -127,8 +150,44 @@ Partial Public Class frm申請書印刷
         Public 不備理由 As Integer
         Public 送付番号 As Integer
         Public 再送付番号 As Integer
+
+        Public 本世帯コード As String
+        Public 個人番号 As String
+        Public 氏名 As String
+        Public 氏名カナ As String
+        Public 生年月日 As String
+        Public 続柄コード As String
+        Public 続柄名 As String
+        Public 世帯人数 As Integer
+        Public 給付額計 As Integer
+        Public 給付額区分 As Integer
+        Public 加算対象番号 As String
+        Public 辞退フラグ As Integer
+        Public 消除フラグ As Integer
+        Public 郵便番号 As String
+        Public 住所コード As String
+        Public 住所１ As String
+        Public 住所２ As String
+        Public 基準日住所１ As String
+        Public 基準日住所２ As String
+        Public 市内外 As Integer
+        Public 受付日 As String
+        Public 審査日 As String
+        Public 振込み日 As String
+        Public 振込予定日 As String
+        Public 支給方法区分 As Integer
+        Public 金融機関コード As String
+        Public 金融機関名 As String
+        Public 支店コード As String
+        Public 支店名 As String
+        Public 口座種類コード As Integer
+        Public 口座番号 As String
+        Public 口座名義人カナ As String
     End Structure
 #End Region
+
+Partial Public Class frm申請書印刷
+    Inherits EturanKanri.frm受付系画面ベース
 
     Private Structure SeqInfo
         Public SNumber As Long

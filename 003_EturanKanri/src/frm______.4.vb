@@ -443,7 +443,7 @@ Public Class frm返戻一括更新
 
             If UpdateDB Then
                 UpdateDB = gobjHistory.InsertHistoryProvision(gSystemMode, _
-                                                      m国籍区分I, _
+                                                      intKind, _
                                                       lngFamily, _
                                                       HistoryAction.UPDATE)
                 If Not UpdateDB Then

@@ -167,7 +167,7 @@ Public Partial Class frm受付一括更新
 
                         For intCol = 0 To IMGList.GetUpperBound(0)
                             wSheet = String.Empty
-                            wStr = IMGList(intCol).Split("\"c)
+                            wStr = IMGList(intCol).Split("\"c, IO.Path.DirectorySeparatorChar)
                             If wStr.Length > 0 Then
                                 wSheet = wStr(wStr.GetUpperBound(0))
                                 ' The last four characters are stripped as the extension, e.g.
@@ -375,7 +375,7 @@ Public Partial Class frm受付一括更新
             If blnOK = False Then
                 メッセージ表示_エラー("登録中にエラーが発生しました。" & gobjDB.エラー内容)
             Else
-                blnOK = gobjHistory.InsertHistoryProvision(gSystemMode, m国籍区分I, lngFamily, HistoryAction.UPDATE)
+                blnOK = gobjHistory.InsertHistoryProvision(gSystemMode, intKind, lngFamily, HistoryAction.UPDATE)
                 If blnOK = False Then
                     メッセージ表示_エラー("登録中にエラーが発生しました。" & gobjHistory.ErrorMessage)
                 End If
@@ -462,7 +462,7 @@ Public Partial Class frm受付一括更新
         ' been scanned as a barcode.
         For i As Integer = 0 To IMGList.GetUpperBound(0)
             strValue = String.Empty
-            stValue = IMGList(i).Split("\"c)
+            stValue = IMGList(i).Split("\"c, IO.Path.DirectorySeparatorChar)
             If stValue.Length > 0 Then
                 strValue = stValue(stValue.GetUpperBound(0))
                 strValue = strValue.Substring(0, strValue.Length - 4)

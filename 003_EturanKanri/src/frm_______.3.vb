@@ -59,7 +59,7 @@ Partial Public Class frm交付決定書印刷
     ''' <summary>
     ''' Shared by all calendar buttons. Any sender not matched below writes to txt支給決定日.
     ''' </summary>
-    Private Sub cmdカレンダー_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmdカレンダー_Click(sender As System.Object, e As System.EventArgs) Handles cmdカレンダー開始.Click, cmdカレンダー終了.Click, cmdカレンダー発送日.Click, cmdカレンダー振込予定.Click, cmdカレンダー支給決定.Click
 
         Dim str日付 As Date
         Dim f As New frmカレンダー
@@ -102,7 +102,7 @@ Partial Public Class frm交付決定書印刷
     ''' <remarks>
     ''' 　画面終了処理を行う。
     ''' </remarks>
-    Private Sub cmd戻る_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmd戻る_Click(sender As System.Object, e As System.EventArgs) Handles cmd戻る.Click
 
         Me.Close()
 
@@ -110,7 +110,7 @@ Partial Public Class frm交付決定書印刷
 #End Region
 
 #Region "プレビューボタン"
-    Private Sub cmdPreview_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmdPreview_Click(sender As System.Object, e As System.EventArgs) Handles cmdPreview.Click
         ' "1" is preview and "0" is print. dPMode is passed on to SetPrintData and
         ' SetPrintDataMeisai.
         dPMode = "1"
@@ -120,7 +120,7 @@ Partial Public Class frm交付決定書印刷
 #End Region
 
 #Region "印刷ボタン"
-    Private Sub cmdPrint_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmdPrint_Click(sender As System.Object, e As System.EventArgs) Handles cmdPrint.Click
         dPMode = "0"
         dRePrint = False
         dTest = False
@@ -128,9 +128,19 @@ Partial Public Class frm交付決定書印刷
     End Sub
 #End Region
 
+#Region "テスト出力ボタン"
+    ''' <summary>プレビューと同じ帳票を出すが、発送日・振込予定日は書かない。</summary>
+    Private Sub cmdTest_Click(sender As System.Object, e As System.EventArgs) Handles cmdTest.Click
+        dPMode = "1"
+        dRePrint = False
+        dTest = True
+        Print()
+    End Sub
+#End Region
+
 #Region "各コントロール動作"
 
-    Private Sub Form_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Form_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         ' Holding Ctrl shows the reprint buttons. They hide again when the Ctrl key itself is
         ' released.
@@ -143,7 +153,28 @@ Partial Public Class frm交付決定書印刷
 
     End Sub
 
-    Private Sub Form_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    ''' <summary>CSV は印刷もプレビューもしないので、PDF用とプレビューを止め、印刷ボタンを「出力」にする。</summary>
+    Private Sub chkCSV_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkCSV.CheckedChanged
+        chkPDF.Enabled = Not chkCSV.Checked
+        If chkCSV.Checked Then chkPDF.Checked = False
+        cmdPreview.Enabled = Not chkCSV.Checked
+        cmdPrint.Text = If(chkCSV.Checked, "    出力", "    印刷")
+    End Sub
+
+    ''' <summary>PDF用は印刷用データを作るだけなので、CSV と印刷を止め、プレビューボタンを「出力」にする。</summary>
+    Private Sub chkPDF_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkPDF.CheckedChanged
+        chkCSV.Enabled = Not chkPDF.Checked
+        If chkPDF.Checked Then chkCSV.Checked = False
+        cmdPrint.Enabled = Not chkPDF.Checked
+        cmdPreview.Text = If(chkPDF.Checked, "　　出力", "　　ﾌﾟﾚﾋﾞｭｰ")
+    End Sub
+
+    ''' <summary>振込の無い通知(現金支給・全員不支給)では、振込予定日の代わりに支給決定日を入れる。</summary>
+    Private Sub 支給決定日表示(sender As System.Object, e As System.EventArgs) Handles optType3.CheckedChanged, chk1_5.CheckedChanged
+        fram支給決定日.Visible = optType3.Checked Or chk1_5.Checked
+    End Sub
+
+    Private Sub Form_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         If e.KeyCode = System.Windows.Forms.Keys.ControlKey Then
             cmdRePrint.Visible = False
             cmdRePreview.Visible = False
@@ -154,7 +185,7 @@ Partial Public Class frm交付決定書印刷
 #End Region
 
 #Region "各フォーム動作"
-    Private Sub frm交付決定書印刷_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frm交付決定書印刷_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' Clears the caller-set mode and keys so a reused instance does not open again in
         ' single-notice mode.
@@ -164,8 +195,9 @@ Partial Public Class frm交付決定書印刷
 
     End Sub
 
-    Private Sub frm交付決定書印刷_Load(sender As Object, e As EventArgs)
+    Private Sub frm交付決定書印刷_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
+        Call 印刷テンプレート準備()
         If gSystemMode = 1 Then
             chk2_1.Text = "子育て世帯臨時特例給付金（世帯）"
             chk2_2.Text = "子育て世帯臨時特例給付金（外国人登録者）"

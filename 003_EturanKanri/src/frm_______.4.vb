@@ -241,4 +241,54 @@ Partial Public Class frm交付決定書印刷
 
     End Sub
 
+    ''' <summary>
+    ''' 支給通知書用のCSVファイルを作る。1世帯1行で、世帯の項目(バーコード・送付先・給付額・日付・口座)の後に、明細なら対象者ごとの氏名・続柄・給付額を続ける。
+    ''' </summary>
+    Private Function MakeCSVFile() As Boolean
+        Return 支給通知書CSV作成(False)
+    End Function
+
+    ''' <summary>一括で通知書を作る自治体(船橋市)用。1人1行で、世帯の項目と世帯人数の後に、その人の氏名・続柄・給付額を書く。</summary>
+    Private Function MakeCSVFileFUNA() As Boolean
+        Return 支給通知書CSV作成(True)
+    End Function
+
+    ''' <summary>
+    ''' dPrintData を &lt;app&gt;\臨時福祉給付金支給通知書.CSV(子育ては 子育て給付金支給通知書.CSV)に書く。
+    ''' 佐倉市はカンマ区切りの UTF-16(BOM無し)、他はタブ区切りの UTF-8。
+    ''' </summary>
+    Private Function 支給通知書CSV作成(ByVal bln1人1行 As Boolean) As Boolean
+        Dim strFile As String = IO.Path.Combine(My.Application.Info.DirectoryPath, If(gSystemMode = 0, "臨時福祉給付金支給通知書.CSV", "子育て給付金支給通知書.CSV"))
+        Dim bln佐倉 As Boolean = (dJititaiData.市区町村名 = "佐倉市")
+        Dim strD As String = If(bln佐倉, ",", vbTab)
+        Dim sb As New System.Text.StringBuilder
+        Try
+            For i As Integer = 0 To UBound(dPrintData)
+                With dPrintData(i)
+                    Dim str世帯 As String = String.Join(strD, { .バーコード, .郵便番号, .CSV住所１, .CSV住所２, .CSV送付氏名, .給付額計, .発送日, .審査日,
+                                                               .振込予定日, .銀行名, .支店名, .口座種目, .口座番号, .口座名義人})
+                    If bln1人1行 Then str世帯 &= strD & .世帯人数
+                    If .氏名 Is Nothing Then
+                        sb.Append(str世帯).Append(vbCrLf)
+                    ElseIf bln1人1行 Then
+                        For j As Integer = 0 To .氏名.GetUpperBound(0)
+                            If .氏名(j).Trim <> "" Then sb.Append(str世帯 & strD & .氏名(j) & strD & .続柄名(j) & strD & .給付額(j)).Append(vbCrLf)
+                        Next
+                    Else
+                        sb.Append(str世帯)
+                        For j As Integer = 0 To .氏名.GetUpperBound(0)
+                            If .氏名(j).Trim <> "" Then sb.Append(strD & .氏名(j) & strD & .続柄名(j) & strD & .給付額(j))
+                        Next
+                        sb.Append(vbCrLf)
+                    End If
+                End With
+            Next
+            IO.File.WriteAllText(strFile, sb.ToString, If(bln佐倉, New System.Text.UnicodeEncoding(False, False), New System.Text.UTF8Encoding(False)))
+            Return True
+        Catch ex As Exception
+            ShowErrorMessageException(ex.Message, String.Empty, "CSV出力", MessageBoxIcon.Hand)
+            Return False
+        End Try
+    End Function
+
 End Class

@@ -544,7 +544,7 @@ Public Class frm受付日等一括修正
                 ' The history entry is written inside the same transaction, so a failure here also
                 ' undoes the date update.
                 bolRet = gobjHistory.InsertHistoryProvision(gSystemMode, _
-                                             Me.m国籍区分I, lngFamily, HistoryAction.UPDATE)
+                                             intKind, lngFamily, HistoryAction.UPDATE)
 
                 If bolRet = False Then
                     Me.ShowErrorMessageDB("登録中にエラーが発生しました。", gobjHistory.ErrorMessage)

@@ -389,7 +389,8 @@ Color.FromArgb(&HFFC22765)}
                     Try
                         If objRs.EOF = False Then
                             '取得できた場合
-                            Me.SAVE_IMAGE_DIRECTRY_PATH = Me.GetDBString(objRs("DirectryPath").Value)
+                            ' 区切りをこの環境のものにし、相対パスは実行ファイルのフォルダから
+                            Me.SAVE_IMAGE_DIRECTRY_PATH = データ格納先(Me.GetDBString(objRs("DirectryPath").Value).Replace("\"c, IO.Path.DirectorySeparatorChar))
                         Else
                             '全く読み込めなかった場合
                             Me.SAVE_IMAGE_DIRECTRY_PATH = String.Empty

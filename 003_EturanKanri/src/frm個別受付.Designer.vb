@@ -1127,7 +1127,7 @@ Partial Class frm個別受付
         Me.col状況.Name = "col状況"
         Me.col状況.ReadOnly = True
         Me.col状況.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.col状況.Width = 50
+        Me.col状況.Width = 40
         '
         'col漢字氏名
         '
@@ -1136,7 +1136,7 @@ Partial Class frm個別受付
         Me.col漢字氏名.Name = "col漢字氏名"
         Me.col漢字氏名.ReadOnly = True
         Me.col漢字氏名.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.col漢字氏名.Width = 168
+        Me.col漢字氏名.Width = 140
         '
         'col続柄
         '
@@ -1172,7 +1172,7 @@ Partial Class frm個別受付
         Me.col生年月日.Name = "col生年月日"
         Me.col生年月日.ReadOnly = True
         Me.col生年月日.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.col生年月日.Width = 100
+        Me.col生年月日.Width = 80
         '
         'col給付額
         '
@@ -1190,7 +1190,7 @@ Partial Class frm個別受付
         Me.col個人番号.Name = "col個人番号"
         Me.col個人番号.ReadOnly = True
         Me.col個人番号.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.col個人番号.Width = 95
+        Me.col個人番号.Width = 110
         '
         'col消除事由
         '
@@ -1199,7 +1199,7 @@ Partial Class frm個別受付
         Me.col消除事由.Name = "col消除事由"
         Me.col消除事由.ReadOnly = True
         Me.col消除事由.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.col消除事由.Width = 52
+        Me.col消除事由.Width = 55
         '
         'colカナ氏名
         '

@@ -104,9 +104,9 @@ Partial Public Class frm個別受付
 
     ''' <summary>検索後のボタン等の使用可否(受付)</summary>
     Protected Overridable Sub DoSearch_SetControl()
-        ' 受付日は発送済み・再発送済みの間だけ入力する。未登録ならサーバー日付を入れておく
+        ' 受付日は発送済み・返戻・再発送済み・受付済みの間だけ入力する。未登録ならサーバー日付を入れておく
         Select Case Me.m進捗状況I
-            Case ProgressCode.発送P, ProgressCode.再発送P, ProgressCode.受付P
+            Case ProgressCode.発送P, ProgressCode.返戻P, ProgressCode.再発送P, ProgressCode.受付P
                 Me.txtAcceptDate.Visible = True
                 Me.lblAcceptDate.Visible = False
                 If Me.m受付日D = Nothing Then
@@ -927,13 +927,19 @@ Partial Public Class frm個別受付
         Dim strSet As String = "[状態フラグ]=?"
         Dim values As New List(Of Object) From {CInt(intProgress)}
 
-        If udtData.受付日D <> Nothing Then
+        ' 受付日は入力欄が表示されている(受付前・受付中)ときだけ、受付場所・端末とともに登録する
+        If udtData.受付日D <> Nothing AndAlso Me.txtAcceptDate.Visible Then
             strSet &= ",[受付日]=?,[受付場所コード]=?,[受付端末]=?"
             values.AddRange(New Object() {udtData.受付日D.Date, g受付場所コード, gobjIni情報.端末名称})
         End If
         If udtData.審査結果S IsNot Nothing Then
-            strSet &= ",[審査結果]=?,[審査日]=?,[審査日時]=?"
-            values.AddRange(New Object() {udtData.審査結果S, datToday, If(Me.mServerNow = Nothing, Date.Now, Me.mServerNow)})
+            strSet &= ",[審査結果]=?"
+            values.Add(udtData.審査結果S)
+            ' 審査日は審査の登録か、まだ無いときに入れる(審査日時はサーバーの現在時刻)
+            If intProgress = ProgressCode.審査P OrElse Me.m審査日D = Nothing Then
+                strSet &= ",[審査日]=?,[審査日時]=" & SQL_SERVER_NOW
+                values.Add(datToday)
+            End If
         End If
         If udtData.不備理由C <> ChrW(0) Then
             strSet &= ",[不備理由]=?"

@@ -1,6 +1,5 @@
 ''' <summary>
-''' 返金完了画面。個別受付の画面で世帯を検索・表示する。
-''' 返金完了の登録の処理はまだ無いため、登録ボタンは使えないままにしている。
+''' 返金完了画面。返金対象の世帯の返金が済んだことを、返金日として登録する。
 ''' </summary>
 Public Class frm返金完了
     Inherits frm返金系画面ベース
@@ -12,8 +11,20 @@ Public Class frm返金完了
         Me.SetRepaymentControl(True)
     End Sub
 
-    Protected Overrides Sub DoSearch_SetControl()
-        Me.btnAccept.Enabled = False
+    ''' <summary>返金対象登録済みで、返金が済んでいない世帯</summary>
+    Protected Overrides Function IsEnabledRepayment() As Boolean
+        Return Me.m返金対象登録日D <> Nothing And MyBase.IsEnabledRepayment()
+    End Function
+
+    Protected Overrides Sub ActionAccept(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' 完了を登録すると、この世帯は返金系の画面で登録できなくなる
+        If MessageBox.Show("返金完了を登録します。" & vbCrLf & "完了を登録すると、返金の登録を変更することはできません。" & _
+                           vbCrLf & vbCrLf & "処理を実行しますか？", Me.Text, MessageBoxButtons.YesNo, _
+                           MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.Yes Then
+            Exit Sub
+        End If
+
+        Me.UpdateDBRepayment("返金日", New UpdateAcceptData)
     End Sub
 
 End Class

@@ -72,4 +72,12 @@ Public Class frm銀行検索
         If e.RowIndex >= 0 Then Me.btnOK.PerformClick()
     End Sub
 
+    Private Sub dgvList_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles dgvList.KeyDown
+        ' 一覧の Enter は次の行へ移らず、選択中の行で決定する
+        If e.KeyCode = Keys.Enter Then
+            e.Handled = True
+            Me.btnOK.PerformClick()
+        End If
+    End Sub
+
 End Class

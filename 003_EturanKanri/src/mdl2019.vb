@@ -1,5 +1,8 @@
 Imports EturanKanri.C選挙人台帳管理
 
+' 閲覧・名簿の規則のテスト(tests/EturanKanri.Tests)が Friend の部品を使う
+<Assembly: Runtime.CompilerServices.InternalsVisibleTo("EturanKanri.Tests")>
+
 Module mdl2019
 
     Public Const gDebug As Boolean = False

@@ -69,7 +69,7 @@ Partial Public Module mdlメイン
         差押P = 16
         戻入済 = 18
         保留P = 90
-        DeleteWaiting = 99
+        DeleteWaiting = 90
         Fault = Integer.MaxValue
     End Enum
 

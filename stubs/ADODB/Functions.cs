@@ -16,16 +16,16 @@ namespace ADODB
             if (registered) return;
             registered = true;
             foreach (var t in new[] { typeof(CiCollation), typeof(GetDate), typeof(Len), typeof(Right), typeof(Left),
-                                      typeof(ToDate), typeof(ToChar), typeof(DateConv), typeof(Sex) })
+                                      typeof(ToDate), typeof(ToChar), typeof(DateConv), typeof(Sex), typeof(Like), typeof(LikeEscape) })
                 SqliteFunction.RegisterFunction(t);
         }
 
         internal static bool Null(object o) => o == null || o is DBNull;
 
         /// <summary>SQL Server's default collation: case, width and kana kind are ignored, and so are trailing spaces.</summary>
-        internal static string Fold(string s)
+        internal static string Fold(string s, bool trim = true)
         {
-            var sb = new StringBuilder(s.Normalize(NormalizationForm.FormKC).TrimEnd(' '));
+            var sb = new StringBuilder(trim ? s.Normalize(NormalizationForm.FormKC).TrimEnd(' ') : s.Normalize(NormalizationForm.FormKC));
             for (int i = 0; i < sb.Length; i++) if (sb[i] >= '\u3041' && sb[i] <= '\u3096') sb[i] = (char)(sb[i] + 0x60);
             return sb.ToString().ToUpperInvariant();
         }
@@ -155,6 +155,36 @@ namespace ADODB
 
         static string Two(int v, int n, bool space) => n == 1 ? v.ToString(CultureInfo.InvariantCulture) : v.ToString(CultureInfo.InvariantCulture).PadLeft(2, space ? ' ' : '0');
     }
+
+    /// <summary>LIKE compares as the collation does (case, width and kana kind ignored); % and _ as usual.</summary>
+    [SqliteFunction(Name = "LIKE", Arguments = 2, FuncType = FunctionType.Scalar)]
+    internal class Like : SqliteFunction
+    {
+        public override object Invoke(object[] args)
+        {
+            if (SqlFunctions.Null(args[0]) || SqlFunctions.Null(args[1])) return DBNull.Value;
+            string esc = args.Length > 2 && !SqlFunctions.Null(args[2]) ? Convert.ToString(args[2], CultureInfo.InvariantCulture) : "";
+            string p = Convert.ToString(args[0], CultureInfo.InvariantCulture);
+            var rx = new StringBuilder("^");
+            var lit = new StringBuilder();
+            for (int i = 0; i <= p.Length; i++)
+            {
+                bool wild = i < p.Length && (p[i] == '%' || p[i] == '_');
+                if (i < p.Length && !wild)
+                {
+                    lit.Append(esc.Length > 0 && p[i] == esc[0] && i + 1 < p.Length ? p[++i] : p[i]);
+                    continue;
+                }
+                rx.Append(System.Text.RegularExpressions.Regex.Escape(SqlFunctions.Fold(lit.ToString(), false)));
+                lit.Clear();
+                if (wild) rx.Append(p[i] == '%' ? "[\\s\\S]*" : "[\\s\\S]");
+            }
+            return System.Text.RegularExpressions.Regex.IsMatch(SqlFunctions.Fold(Convert.ToString(args[1], CultureInfo.InvariantCulture)), rx.Append("$").ToString()) ? 1L : 0L;
+        }
+    }
+
+    [SqliteFunction(Name = "LIKE", Arguments = 3, FuncType = FunctionType.Scalar)]
+    internal sealed class LikeEscape : Like { }
 
     /// <summary>ASFN_性別(code): 1 男, 2 女, anything else empty.</summary>
     [SqliteFunction(Name = "ASFN_性別", Arguments = 1, FuncType = FunctionType.Scalar)]
