@@ -20,8 +20,7 @@ Public Class PrintingTests
             "[User]", "ユーザーID=u1", "DB更新可=1"}), Text.Encoding.UTF8)
         Assert.True(mdlメイン.起動準備(strIni))
         If Directory.Exists(AccessReport.Report.OutputFolder) Then Directory.Delete(AccessReport.Report.OutputFolder, True)
-        ' 給付額区分 0(対象外)、世帯501:世帯主と妻(代表者 1001、支給番号 1、口座登録済)
-        実行("INSERT INTO 項目名 VALUES ('06','0','0',N'対象外','0',NULL,NULL,NULL)")
+        ' 世帯501:世帯主と妻(代表者 1001、支給番号 1、口座登録済)
         実行("UPDATE 項目名 SET 翻訳１ = N'給付市' WHERE 項目種別コード = '01' AND キー１ = '1'")
         実行("INSERT INTO 受給者.dbo.[個人情報] ([個人番号],[国籍区分],[世帯コード],[漢字氏名],[カナ氏名],[続柄コード],[続柄名],[性別],[生年月日],[定額給付額区分],[現住所郵便番号],[現住所１],[現住所２]) VALUES " &
              "(1001,0,501,N'給付　太郎',N'ｷﾕｳﾌ ﾀﾛｳ','02',N'世帯主','1','19600101','1',1000013,N'霞が関一丁目３番２号',N'郵便プラザ503室'),(1002,0,501,N'給付　花子',N'ｷﾕｳﾌ ﾊﾅｺ','03',N'妻','2','19650202','2',1000013,N'霞が関一丁目３番２号',N'郵便プラザ503室')")
