@@ -188,6 +188,7 @@ Public Class frm帳票印刷ベース
             End If
         End If
         job_msg.Text = ""
+        job_bar.Value = 0
         Me.Enabled = True
     End Sub
 
