@@ -86,18 +86,6 @@ Public Class BulkAndHistoryTests
         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(txt, {New KeyPressEventArgs(ChrW(13))})
     End Sub
 
-    Private Shared Function 値(ByVal strSql As String) As Object
-        Dim rs As ADODB.Recordset = Nothing
-        Assert.True(gobjDB.RsSelect(strSql, rs, 60), gobjDB.エラー内容)
-        Dim obj As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
-        rs.Close()
-        Return obj
-    End Function
-
-    Private Shared Sub 実行(ByVal strSql As String)
-        Assert.True(gobjDB.DbExecute(strSql, 60), gobjDB.エラー内容)
-    End Sub
-
     Private Shared Function 給付(ByVal lng世帯 As Long, ByVal str項目 As String) As String
         Return CDB.NullToSpace(値("SELECT " & str項目 & " FROM 受付.dbo.[定額給付情報] WHERE [世帯コード]=" & lng世帯)).ToString
     End Function
@@ -410,11 +398,7 @@ Public Class BulkAndHistoryTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         mTimer.Dispose()
-        If gobjDB IsNot Nothing Then gobjDB.CloseDataBase()
-        Try
-            Directory.Delete(mFolder, True)
-        Catch ex As IOException
-        End Try
+        データベースを閉じてフォルダを消す(mFolder)
     End Sub
 
 End Class

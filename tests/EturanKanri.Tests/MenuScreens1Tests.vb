@@ -90,10 +90,6 @@ Public Class MenuScreens1Tests
         Return If(IsDBNull(obj), Nothing, obj)
     End Function
 
-    Private Shared Sub 実行(ByVal strSql As String)
-        Assert.True(gobjDB.DbExecute(strSql, 60), gobjDB.エラー内容)
-    End Sub
-
     Private Shared Function 世帯(ByVal strField As String, ByVal lng世帯 As Long) As Object
         Return 値("SELECT [" & strField & "] FROM 定額給付情報 WHERE [世帯コード]=" & lng世帯)
     End Function
@@ -249,11 +245,7 @@ Public Class MenuScreens1Tests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If gobjDB IsNot Nothing Then gobjDB.CloseDataBase()
-        Try
-            Directory.Delete(mFolder, True)
-        Catch ex As IOException
-        End Try
+        データベースを閉じてフォルダを消す(mFolder)
     End Sub
 
 End Class

@@ -40,18 +40,6 @@ Public Class MenuScreens2Tests
         tmr.Dispose()
     End Sub
 
-    Private Shared Function 値(ByVal strSql As String) As Object
-        Dim rs As ADODB.Recordset = Nothing
-        Assert.True(gobjDB.RsSelect(strSql, rs, 60), gobjDB.エラー内容)
-        Dim obj As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
-        rs.Close()
-        Return obj
-    End Function
-
-    Private Shared Sub 実行(ByVal strSql As String)
-        Assert.True(gobjDB.DbExecute(strSql, 60), gobjDB.エラー内容)
-    End Sub
-
     ''' <summary>ホストデータの1行(取り込み項目の順、指定の無い項目は空)</summary>
     Private Shared Function 住民行(ByVal ParamArray pairs() As String) As String
         Dim items(Cホストデータ管理.取り込み項目.Length - 1) As String
@@ -222,11 +210,7 @@ Public Class MenuScreens2Tests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If gobjDB IsNot Nothing Then gobjDB.CloseDataBase()
-        Try
-            Directory.Delete(mFolder, True)
-        Catch ex As IOException
-        End Try
+        データベースを閉じてフォルダを消す(mFolder)
     End Sub
 
 End Class

@@ -29,18 +29,6 @@ Public Class PrintingTests
         実行("INSERT INTO 受付.dbo.[銀行マスタ] VALUES ('0001','001',N'給付銀行',N'本店')")
     End Sub
 
-    Private Shared Sub 実行(ByVal strSql As String)
-        Assert.True(gobjDB.DbExecute(strSql, 60), gobjDB.エラー内容)
-    End Sub
-
-    Private Shared Function 値(ByVal strSql As String) As Object
-        Dim rs As ADODB.Recordset = Nothing
-        Assert.True(gobjDB.RsSelect(strSql, rs, 60), gobjDB.エラー内容)
-        Dim obj As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
-        rs.Close()
-        Return obj
-    End Function
-
     ''' <summary>印刷用データベースの1つ目の値</summary>
     Private Function 印刷DB値(ByVal strSql As String) As Object
         Dim con As New ADODB.Connection

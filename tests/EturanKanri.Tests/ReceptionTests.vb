@@ -106,18 +106,6 @@ Public Class ReceptionTests
         Next
     End Sub
 
-    Private Shared Function 値(ByVal strSql As String) As Object
-        Dim rs As ADODB.Recordset = Nothing
-        Assert.True(gobjDB.RsSelect(strSql, rs, 60), gobjDB.エラー内容)
-        Dim obj As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
-        rs.Close()
-        Return obj
-    End Function
-
-    Private Shared Sub 実行(ByVal strSql As String)
-        Assert.True(gobjDB.DbExecute(strSql, 60), gobjDB.エラー内容)
-    End Sub
-
     ''' <summary>世帯の給付情報の列(カンマ区切りで複数)を | でつないで返す。NULL は空。</summary>
     Private Shared Function 給付(ByVal lng世帯 As Long, ByVal str項目 As String) As String
         Return 行("受付.dbo.[定額給付情報]", "[世帯コード]=" & lng世帯, str項目)
@@ -353,11 +341,7 @@ Public Class ReceptionTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         mTimer.Dispose()
-        If gobjDB IsNot Nothing Then gobjDB.CloseDataBase()
-        Try
-            Directory.Delete(mFolder, True)
-        Catch ex As IOException
-        End Try
+        データベースを閉じてフォルダを消す(mFolder)
     End Sub
 
 End Class

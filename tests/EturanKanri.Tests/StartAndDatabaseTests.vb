@@ -29,14 +29,6 @@ Public Class StartAndDatabaseTests
         Return frm.Controls.Find(strName, True)(0)
     End Function
 
-    Private Shared Function 値(ByVal strSql As String) As Object
-        Dim rs As ADODB.Recordset = Nothing
-        Assert.True(gobjDB.RsSelect(strSql, rs, 60), gobjDB.エラー内容)
-        Dim obj As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
-        rs.Close()
-        Return obj
-    End Function
-
     <Fact>
     Public Sub 新しいDBで起動するとメニューが項目名の機能フラグを作り_フラグと利用者の制限でボタンを決める()
         起動("0")
@@ -104,11 +96,7 @@ Public Class StartAndDatabaseTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If gobjDB IsNot Nothing Then gobjDB.CloseDataBase()
-        Try
-            Directory.Delete(mFolder, True)
-        Catch ex As IOException
-        End Try
+        データベースを閉じてフォルダを消す(mFolder)
     End Sub
 
 End Class
