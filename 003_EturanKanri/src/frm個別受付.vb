@@ -895,14 +895,22 @@ Partial Public Class frm個別受付
 
     ''' <summary>申請勧奨通知不達の印を直ちに登録する</summary>
     Private Sub updateDBNotReachState(ByVal bolWriteHistory As Boolean)
+        Me.UpdateDBProvisionField("申請勧奨不達", gobjDBRelate.GetNotReachDBValue(Me.m申請勧奨不達B), bolWriteHistory, "申請勧奨通知不達")
+    End Sub
+
+    ''' <summary>
+    ''' 表示中の世帯の 定額給付情報 の1列(strField)を objValue にし、bolWriteHistory なら処理履歴も残す(1つのトランザクション)。
+    ''' 失敗は「strTitle の登録中にエラーが発生しました。」で知らせる。
+    ''' </summary>
+    Protected Function UpdateDBProvisionField(ByVal strField As String, ByVal objValue As Object, ByVal bolWriteHistory As Boolean, ByVal strTitle As String) As Boolean
         Dim strError As String = Nothing
         Dim rs As ADODB.Recordset = Nothing
         Dim blnExec As Boolean = gobjDB.DbBeginTrans()
         If Not blnExec Then strError = gobjDB.エラー内容
         If blnExec Then
-            blnExec = パラメータ付き実行("UPDATE " & Me.TableAccept("定額給付情報") & " SET [申請勧奨不達]=?" & _
+            blnExec = パラメータ付き実行("UPDATE " & Me.TableAccept("定額給付情報") & " SET [" & strField & "]=?" & _
                                          " WHERE [種別コード]=? AND [国籍区分]=? AND [世帯コード]=?;", rs, strError, _
-                                         gobjDBRelate.GetNotReachDBValue(Me.m申請勧奨不達B), gSystemMode, Me.m国籍区分I, Me.m世帯コードL)
+                                         objValue, gSystemMode, Me.m国籍区分I, Me.m世帯コードL)
         End If
         If blnExec AndAlso bolWriteHistory Then
             blnExec = gobjHistory.InsertHistoryProvision(gSystemMode, Me.m国籍区分I, Me.m世帯コードL, HistoryAction.UPDATE)
@@ -914,9 +922,10 @@ Partial Public Class frm個別受付
         End If
         If Not blnExec Then
             gobjDB.DbRollbackTrans()
-            Me.ShowErrorMessageDB("申請勧奨通知不達の登録中にエラーが発生しました。", strError)
+            Me.ShowErrorMessageDB(strTitle & "の登録中にエラーが発生しました。", strError)
         End If
-    End Sub
+        Return blnExec
+    End Function
 
     ''' <summary>
     ''' 給付情報(進捗状況・受付・審査・理由・給付額計)、世帯員の辞退・返金対象、口座情報を

@@ -85,28 +85,7 @@ Public Class frm振込NG
 
     ''' <summary>振込み障害理由を登録し、処理履歴を残す</summary>
     Private Function updateDBPayNGReason(ByVal chrReason As Char) As Boolean
-        Dim strError As String = Nothing
-        Dim rs As ADODB.Recordset = Nothing
-        Dim blnExec As Boolean = gobjDB.DbBeginTrans()
-        If Not blnExec Then strError = gobjDB.エラー内容
-        If blnExec Then
-            blnExec = パラメータ付き実行("UPDATE " & Me.TableAccept("定額給付情報") & " SET [振込み障害理由]=?" & _
-                                         " WHERE [種別コード]=? AND [国籍区分]=? AND [世帯コード]=?;", rs, strError, _
-                                         chrReason.ToString, gSystemMode, Me.m国籍区分I, Me.m世帯コードL)
-        End If
-        If blnExec Then
-            blnExec = gobjHistory.InsertHistoryProvision(gSystemMode, Me.m国籍区分I, Me.m世帯コードL, HistoryAction.UPDATE)
-            If Not blnExec Then strError = gobjHistory.ErrorMessage
-        End If
-        If blnExec Then
-            blnExec = gobjDB.DbCommitTrans()
-            If Not blnExec Then strError = gobjDB.エラー内容
-        End If
-        If Not blnExec Then
-            gobjDB.DbRollbackTrans()
-            Me.ShowErrorMessageDB("振込み障害理由の登録中にエラーが発生しました。", strError)
-        End If
-        Return blnExec
+        Return Me.UpdateDBProvisionField("振込み障害理由", chrReason.ToString, True, "振込み障害理由")
     End Function
 
 End Class

@@ -26,28 +26,7 @@ Public Class frm返金系画面ベース
     ''' </summary>
     Protected Sub UpdateDBRepayment(ByVal strDateField As String, ByVal udtData As UpdateAcceptData)
         Dim datToday As Date = If(Me.mServerNow = Nothing, Date.Today, Me.mServerNow.Date)
-        Dim strError As String = Nothing
-        Dim rs As ADODB.Recordset = Nothing
-        Dim blnExec As Boolean = gobjDB.DbBeginTrans()
-        If Not blnExec Then strError = gobjDB.エラー内容
-        If blnExec Then
-            blnExec = パラメータ付き実行("UPDATE " & Me.TableAccept("定額給付情報") & " SET [" & strDateField & "]=?" & _
-                                         " WHERE [種別コード]=? AND [国籍区分]=? AND [世帯コード]=?;", rs, strError, _
-                                         datToday, gSystemMode, Me.m国籍区分I, Me.m世帯コードL)
-        End If
-        If blnExec Then
-            blnExec = gobjHistory.InsertHistoryProvision(gSystemMode, Me.m国籍区分I, Me.m世帯コードL, HistoryAction.UPDATE)
-            If Not blnExec Then strError = gobjHistory.ErrorMessage
-        End If
-        If blnExec Then
-            blnExec = gobjDB.DbCommitTrans()
-            If Not blnExec Then strError = gobjDB.エラー内容
-        End If
-        If Not blnExec Then
-            gobjDB.DbRollbackTrans()
-            Me.ShowErrorMessageDB(Me.btnAccept.Text.Replace(vbLf, String.Empty) & "の登録中にエラーが発生しました。", strError)
-            Exit Sub
-        End If
+        If Not Me.UpdateDBProvisionField(strDateField, datToday, True, Me.btnAccept.Text.Replace(vbLf, String.Empty)) Then Exit Sub
 
         Me.UpdateDB(Me.m進捗状況I, udtData)
     End Sub
