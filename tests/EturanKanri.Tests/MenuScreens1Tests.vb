@@ -10,14 +10,7 @@ Public Class MenuScreens1Tests
 
     ''' <summary>世帯 501：振込データ作成済み、502：支給完了、503：受付済み、504：支給完了で返金対象登録済み。振込み障害理由の候補2つ。</summary>
     Public Sub New()
-        Directory.CreateDirectory(mFolder)
-        Dim strIni As String = Path.Combine(mFolder, "EturanKanri.ini")
-        File.WriteAllText(strIni, String.Join(vbCrLf, {
-            "[DB]", "DB_Server=" & Path.Combine(mFolder, "Data"),
-            "DB_Database=受付", "DB_DatabaseU=受付", "DB_DatabaseJ=受給者", "DB_DatabaseJR=受給者", "DB_DatabaseJK=受給者", "DB_DatabaseM=メモ",
-            "[System]", "SystemMode=0", "受付場所コード=1", "端末名称=T1",
-            "[User]", "ユーザーID=u1", "DB更新可=1"}), Text.Encoding.UTF8)
-        Assert.True(mdlメイン.起動準備(strIni))
+        一時フォルダで起動(mFolder, New String() {}, New String() {})
         実行("INSERT INTO 受付.dbo.[定額給付情報] ([種別コード],[国籍区分],[世帯コード],[バーコード],[支給番号],[代表者番号],[状態フラグ],[受付日],[審査結果],[振込み結果],[返金対象登録日]) VALUES " &
              "(0,0,501,'0501',501,1001,7,'2015-02-01','0',NULL,NULL),(0,0,502,'0502',502,1002,8,'2015-02-01','0','0',NULL),(0,0,503,'0503',503,1003,4,'2015-02-01',NULL,NULL,NULL),(0,0,504,'0504',504,1004,8,'2015-02-01','0','0','2015-04-01')")
         実行("INSERT INTO 受給者.dbo.[個人情報] ([個人番号],[国籍区分],[世帯コード],[漢字氏名],[定額給付額区分]) VALUES (1001,0,501,N'一','1'),(1002,0,502,N'二','1'),(1003,0,503,N'三','1'),(1004,0,504,N'四','1')")

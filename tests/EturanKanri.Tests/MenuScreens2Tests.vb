@@ -10,14 +10,7 @@ Public Class MenuScreens2Tests
     Private Shared ReadOnly mSJIS As Text.Encoding = Text.Encoding.GetEncoding(932)
 
     Public Sub New()
-        Directory.CreateDirectory(mFolder)
-        Dim strIni As String = Path.Combine(mFolder, "EturanKanri.ini")
-        File.WriteAllText(strIni, String.Join(vbCrLf, {
-            "[DB]", "DB_Server=" & Path.Combine(mFolder, "Data"),
-            "DB_Database=受付", "DB_DatabaseU=受付", "DB_DatabaseJ=受給者", "DB_DatabaseJR=受給者", "DB_DatabaseJK=受給者", "DB_DatabaseM=メモ",
-            "[System]", "SystemMode=0", "受付場所コード=1", "端末名称=T1", "DefaultFileSave=" & mFolder,
-            "[User]", "ユーザーID=u1", "DB更新可=1"}), Text.Encoding.UTF8)
-        Assert.True(mdlメイン.起動準備(strIni))
+        一時フォルダで起動(mFolder, {"DefaultFileSave=" & mFolder}, New String() {})
     End Sub
 
     ''' <summary>画面を出してボタンを押す。その間に出たメッセージボックスは「はい」で閉じ、文を mMessages に残す。</summary>

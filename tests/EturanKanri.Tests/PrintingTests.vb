@@ -11,14 +11,7 @@ Public Class PrintingTests
     Private ReadOnly mToday As String = C日付.和暦変換(Now, "gy年M月d日")
 
     Public Sub New()
-        Directory.CreateDirectory(mFolder)
-        Dim strIni As String = Path.Combine(mFolder, "EturanKanri.ini")
-        File.WriteAllText(strIni, String.Join(vbCrLf, {
-            "[DB]", "DB_Server=" & Path.Combine(mFolder, "Data"),
-            "DB_Database=受付", "DB_DatabaseU=受付", "DB_DatabaseJ=受給者", "DB_DatabaseJR=受給者", "DB_DatabaseJK=受給者", "DB_DatabaseM=メモ",
-            "[System]", "SystemMode=0", "受付場所コード=1", "端末名称=T1",
-            "[User]", "ユーザーID=u1", "DB更新可=1"}), Text.Encoding.UTF8)
-        Assert.True(mdlメイン.起動準備(strIni))
+        一時フォルダで起動(mFolder, New String() {}, New String() {})
         If Directory.Exists(AccessReport.Report.OutputFolder) Then Directory.Delete(AccessReport.Report.OutputFolder, True)
         ' 世帯501:世帯主と妻(代表者 1001、支給番号 1、口座登録済)
         実行("UPDATE 項目名 SET 翻訳１ = N'給付市' WHERE 項目種別コード = '01' AND キー１ = '1'")

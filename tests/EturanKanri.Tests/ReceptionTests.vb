@@ -13,14 +13,7 @@ Public Class ReceptionTests
     Private mError As Exception
 
     Public Sub New()
-        Directory.CreateDirectory(mFolder)
-        Dim strIni As String = Path.Combine(mFolder, "EturanKanri.ini")
-        File.WriteAllText(strIni, String.Join(vbCrLf, {
-            "[DB]", "DB_Server=" & Path.Combine(mFolder, "Data"),
-            "DB_Database=受付", "DB_DatabaseU=受付", "DB_DatabaseJ=受給者", "DB_DatabaseJR=受給者", "DB_DatabaseJK=受給者", "DB_DatabaseM=メモ",
-            "[System]", "SystemMode=0", "受付場所コード=1", "端末名称=T1",
-            "[User]", "ユーザーID=u1", "DB更新可=1"}), Text.Encoding.UTF8)
-        Assert.True(mdlメイン.起動準備(strIni))
+        一時フォルダで起動(mFolder, New String() {}, New String() {})
         ' 世帯501(発送済)：世帯主と妻、502・504(発送済)：1人、503：振込済(口座あり)
         実行("INSERT INTO 受給者.dbo.[個人情報] ([個人番号],[国籍区分],[世帯コード],[漢字氏名],[カナ氏名],[性別],[続柄コード],[生年月日],[定額給付額区分]) VALUES " &
              "(1001,0,501,N'給付　太郎',N'ｷｭｳﾌ ﾀﾛｳ','1','02','19600101','1'),(1002,0,501,N'給付　花子',N'ｷｭｳﾌ ﾊﾅｺ','2','03','19650202','2')," &

@@ -9,14 +9,7 @@ Public Class StartAndDatabaseTests
 
     ''' <summary>新しいフォルダに設定ファイルを書き、起動準備を行う。</summary>
     Private Sub 起動(ByVal str情報参照制限 As String)
-        Directory.CreateDirectory(mFolder)
-        Dim strIni As String = Path.Combine(mFolder, "EturanKanri.ini")
-        File.WriteAllText(strIni, String.Join(vbCrLf, {
-            "[DB]", "DB_Server=" & Path.Combine(mFolder, "Data"),
-            "DB_Database=受付", "DB_DatabaseU=受付", "DB_DatabaseJ=受給者", "DB_DatabaseJR=受給者", "DB_DatabaseJK=受給者", "DB_DatabaseM=メモ",
-            "[System]", "SystemMode=0", "受付場所コード=1", "端末名称=T1",
-            "[User]", "ユーザーID=u1", "DB更新可=1", "情報参照制限=" & str情報参照制限}), Text.Encoding.UTF8)
-        Assert.True(mdlメイン.起動準備(strIni))
+        一時フォルダで起動(mFolder, New String() {}, {"情報参照制限=" & str情報参照制限})
     End Sub
 
     Private Function メニューを開く() As Form

@@ -3,6 +3,24 @@
 ''' </summary>
 Friend Module TestDatabase
 
+    ''' <summary>
+    ''' strFolder に設定ファイル(データベースは strFolder\Data、利用者 u1 は DB 更新可)を書き、起動準備を行う。
+    ''' strSystem・strUser の行は [System]・[User] の決まった行の後に付く。
+    ''' </summary>
+    Friend Sub 一時フォルダで起動(ByVal strFolder As String, ByVal strSystem() As String, ByVal strUser() As String)
+        Directory.CreateDirectory(strFolder)
+        Dim strIni As String = Path.Combine(strFolder, "EturanKanri.ini")
+        Dim lines As New List(Of String) From {
+            "[DB]", "DB_Server=" & Path.Combine(strFolder, "Data"),
+            "DB_Database=受付", "DB_DatabaseU=受付", "DB_DatabaseJ=受給者", "DB_DatabaseJR=受給者", "DB_DatabaseJK=受給者", "DB_DatabaseM=メモ",
+            "[System]", "SystemMode=0", "受付場所コード=1", "端末名称=T1"}
+        lines.AddRange(strSystem)
+        lines.AddRange({"[User]", "ユーザーID=u1", "DB更新可=1"})
+        lines.AddRange(strUser)
+        File.WriteAllText(strIni, String.Join(vbCrLf, lines), Text.Encoding.UTF8)
+        Assert.True(mdlメイン.起動準備(strIni))
+    End Sub
+
     ''' <summary>SELECT の1行目1列目(行が無ければ Nothing)。</summary>
     Friend Function 値(ByVal strSql As String) As Object
         Dim rs As ADODB.Recordset = Nothing
