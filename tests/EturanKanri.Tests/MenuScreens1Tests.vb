@@ -32,7 +32,7 @@ Public Class MenuScreens1Tests
         AddHandler tmr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
                                      If f.GetType.Name = "MessageBoxForm" Then
-                                         mMessages.Add(CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                                         mMessages.Add(メッセージの文(f))
                                          f.DialogResult = DialogResult.Yes
                                      ElseIf frmScreen Is Nothing AndAlso f IsNot menu AndAlso f.Visible Then
                                          ' 画面の操作はタイマーの外で行う(その間のメッセージボックスもこのタイマーが閉じる)

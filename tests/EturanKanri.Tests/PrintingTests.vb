@@ -60,7 +60,7 @@ Public Class PrintingTests
         AddHandler tmr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
                                      If f.GetType.Name <> "MessageBoxForm" Then Continue For
-                                     mMessages.Add(CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                                     mMessages.Add(メッセージの文(f))
                                      f.DialogResult = DialogResult.Yes
                                  Next
                              End Sub

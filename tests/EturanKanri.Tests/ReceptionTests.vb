@@ -40,7 +40,7 @@ Public Class ReceptionTests
     Private Sub 見張り(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
             If f.GetType.Name = "MessageBoxForm" Then
-                mMessages.Add(CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                mMessages.Add(メッセージの文(f))
                 f.DialogResult = DialogResult.Yes
             ElseIf f.Modal AndAlso f.Enabled AndAlso mDialogs.ContainsKey(f.GetType.Name) Then
                 Dim act As Action(Of Form) = mDialogs(f.GetType.Name)

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 各テストクラスが一時フォルダに作ったデータベースを読み書きし、最後に閉じて消すための共通の手続き。
+''' 各テストクラスが共通に使う手続き：一時フォルダのデータベースで起動し、読み書きし、最後に閉じて消す。出たメッセージの文を読む。
 ''' </summary>
 Friend Module TestDatabase
 
@@ -42,5 +42,10 @@ Friend Module TestDatabase
         Catch ex As IOException
         End Try
     End Sub
+
+    ''' <summary>Mono のメッセージボックス(MessageBoxForm)に出ている文。</summary>
+    Friend Function メッセージの文(ByVal f As Form) As String
+        Return CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+    End Function
 
 End Module
