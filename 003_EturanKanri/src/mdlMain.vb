@@ -192,11 +192,11 @@ Partial Public Module mdlメイン
     End Function
 
     Private Function 受付場所名取得(ByVal strコード As String) As String
-        Dim cmd As New ADODB.Command
-        cmd.ActiveConnection = gobjDB.Connection
-        cmd.CommandText = "SELECT [翻訳１] FROM " & gobjDBRelate.TableAccept("v項目名_受付場所") & " WHERE [キー１]=?"
-        cmd.Parameters.Append(cmd.CreateParameter("キー１", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 40, strコード))
-        Dim rs As ADODB.Recordset = cmd.Execute()
+        Dim rs As ADODB.Recordset = Nothing
+        Dim strエラー As String = Nothing
+        If Not パラメータ付き実行("SELECT [翻訳１] FROM " & gobjDBRelate.TableAccept("v項目名_受付場所") & " WHERE [キー１]=?", rs, strエラー, strコード) Then
+            Throw New ApplicationException(strエラー)
+        End If
         Dim strName As String = String.Empty
         If Not rs.EOF Then strName = CDB.NullToSpace(rs.Fields(0).Value).ToString
         rs.Close()
