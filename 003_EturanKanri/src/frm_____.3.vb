@@ -785,9 +785,10 @@ Partial Public Class frm申請書印刷
 
 
                 ' The entry matches on both 状態フラグ and 不備理由, and the last match wins. If nothing
-                ' matches, the previous text stays. Each row repeats the lookup, so the last row
+                ' matches, the text stays empty. Each row repeats the lookup, so the last row
                 ' of the household decides.
-                If chkFubi.Checked = True AndAlso dFubiData.GetUpperBound(0) > -1 Then
+                dPrintData(lngPrintCountKUBUN).不備理由内容 = String.Empty
+                If (chkFubi.Checked = True Or chkKumi.Checked = True) AndAlso dFubiData.GetUpperBound(0) > -1 Then
                     For jj = 0 To dFubiData.GetUpperBound(0)
                         If dFubiData(jj).状態フラグ = i状態フラグ And
                             dFubiData(jj).不備理由 = i不備理由 Then

@@ -94,13 +94,13 @@ Partial Public Class frm申請書印刷
         End If
 
         ' A failed reason query leaves ErrorMSG unset and processing continues.
+        i = -1
+        ReDim dFubiData(i)        '不備理由配列
         If chkFubi.Checked = True Then
             '不備理由
             SQL = "SELECT '5' AS 状態, キー1, 翻訳1 FROM v項目名_不備理由 "
             SQL += "ORDER BY 状態, キー1"
             is戻り値 = データ抽出(SQL, mobjRecordSet)
-            i = -1
-            ReDim dFubiData(i)        '不備理由配列
             If is戻り値 = True Then
                 Do Until mobjRecordSet.EOF
                     i = UBound(dFubiData) + 1
@@ -130,19 +130,18 @@ Partial Public Class frm申請書印刷
             End If
         End If
 
-        ' This resets dFubiData, so with both boxes checked the defect and transfer reasons
-        ' gathered above are replaced by return reasons, and 状態フラグ is not set on these entries.
+        ' Return reasons are added after the others and match households in status 8 (出力不備理由 is
+        ' then the 振込み障害理由), so with both boxes checked they win over the transfer reasons.
         If chkKumi.Checked = True Then
             '組戻し理由
             SQL = "SELECT キー1, 翻訳1 FROM v項目名_組戻し理由 "
             SQL += "ORDER BY キー1"
             is戻り値 = データ抽出(SQL, mobjRecordSet)
-            i = -1
-            ReDim dFubiData(i)              '不備理由配列
             If is戻り値 = True Then
                 Do Until mobjRecordSet.EOF
                     i = UBound(dFubiData) + 1
                     ReDim Preserve dFubiData(i)      '配列の要素をひとつ増やす
+                    dFubiData(i).状態フラグ = 8
                     dFubiData(i).不備理由 = gobjDBRelate.GetDBInteger(mobjRecordSet.Fields("キー1").Value, 0)
                     dFubiData(i).不備理由内容 = gobjDBRelate.GetDBString(mobjRecordSet.Fields("翻訳1").Value)
                     mobjRecordSet.MoveNext()

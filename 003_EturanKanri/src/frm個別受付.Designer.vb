@@ -2762,7 +2762,7 @@ Partial Class frm個別受付
         Me.btnF07.Name = "btnF07"
         Me.btnF07.Size = New System.Drawing.Size(76, 46)
         Me.btnF07.TabIndex = 178
-        Me.btnF07.Text = ""
+        Me.btnF07.Text = "送付" & Global.Microsoft.VisualBasic.ChrW(10) & "ラベル"
         Me.btnF07.UseVisualStyleBackColor = False
         '
         'lblH_Function8

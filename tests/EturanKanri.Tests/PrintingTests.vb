@@ -93,6 +93,18 @@ Public Class PrintingTests
         frm.Close()
         Assert.Equal("3|" & Now.ToString("yyyy/MM/dd") & "|1|1", 値("SELECT [状態フラグ]||'|'||[再発送日]||'|'||[送付番号]||'|'||[再送付番号] FROM 受付.dbo.[定額給付情報]"))
         Assert.Equal(2L, CLng(値("SELECT COUNT(*) FROM 受付.dbo.[受付処理履歴_給付情報]")))
+
+        ' 振込みできなかった世帯502の組戻し通知書には、振込み障害理由の番号の組戻し理由が出る。番号に理由の無い世帯には何も出ない
+        実行("INSERT INTO 受給者.dbo.[個人情報] ([個人番号],[国籍区分],[世帯コード],[漢字氏名],[続柄名],[性別],[生年月日],[定額給付額区分],[現住所郵便番号],[現住所１]) VALUES (1003,0,502,N'組戻　三郎',N'世帯主','1','19700101','1',1000013,N'霞が関一丁目３番２号')")
+        実行("INSERT INTO 受付.dbo.[定額給付情報] ([種別コード],[国籍区分],[世帯コード],[バーコード],[支給番号],[代表者番号],[世帯人数],[給付額計],[状態フラグ],[振込み結果],[振込み日],[振込み障害理由]) VALUES (0,0,502,'0000502',2,1003,1,15000,8,'1','2015/03/31','1')")
+        実行("INSERT INTO 項目名 VALUES ('18','1','0',N'口座解約済み',NULL,NULL,NULL,NULL)")
+        For Each strReason As String In {"口座解約済み", ""}
+            frm = New frm申請書印刷
+            押す(frm, "cmdPrint", "chk1_4", "0", "chk1_3", "1", "chkKumi", "1", "txt日付開始", "平成27年3月1日")
+            frm.Close()
+            Assert.Equal("組戻　三郎|" & strReason, 印刷DB値("SELECT 送付氏名1||'|'||不備理由 FROM 申請書"))
+            実行("UPDATE 受付.dbo.[定額給付情報] SET [振込み障害理由] = '2', [状態フラグ] = 8 WHERE [世帯コード] = 502")
+        Next
     End Sub
 
     <Fact>
@@ -174,9 +186,8 @@ Public Class PrintingTests
         Dim frm As New frm個別受付(1001)
         frm.Show()
         Application.DoEvents()
-        ' F7 の見出しと使用可否は個別受付の画面が決める。ここでは押せるようにして押す
-        部品(Of Button)(frm, "btnF07").Enabled = True
-        部品(Of Button)(frm, "btnF07").PerformClick()
+        ' 利用者と同じく F7 キーを押す(使えないボタンならキーも効かない)
+        GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {New KeyEventArgs(Keys.F7)})
         frm.Close()
 
         Dim strLabel As String = 帳票().Single
