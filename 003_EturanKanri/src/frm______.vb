@@ -147,6 +147,7 @@ Public Partial Class frm受付一括更新
         Const COL_TARGET_FLAG As Integer = 7
         Dim wSheet As String
         Dim wTarget As String
+        Dim wExt As String
         Dim wStr() As String
         Dim wResult As Boolean = True
 
@@ -173,20 +174,21 @@ Public Partial Class frm受付一括更新
                                 ' The last four characters are stripped as the extension, e.g.
                                 ' "0000012345.TIF" becomes "0000012345", which is compared with
                                 ' the name held in column 9.
+                                wExt = wSheet.Substring(wSheet.Length - 4)
                                 wSheet = wSheet.Substring(0, wSheet.Length - 4)
                                 If wTarget = wSheet Then
                                     ' If a received image with this name already exists, only the
                                     ' existing received files are renamed (.TIF becomes _1.TIF, or
-                                    ' _1.TIF becomes _2.TIF when _1 exists); the scanned source
-                                    ' image is not moved in that case.
-                                    If My.Computer.FileSystem.FileExists(ACCFolder & "\" & wTarget & ".TIF") Then
-                                        If My.Computer.FileSystem.FileExists(ACCFolder & "\" & wTarget & "_1.TIF") Then
-                                            My.Computer.FileSystem.RenameFile(ACCFolder & "\" & wTarget & "_1.TIF", wTarget & "_2.TIF")
+                                    ' _1.TIF becomes _2.TIF when _1 exists; .JPG likewise); the
+                                    ' scanned source image is not moved in that case.
+                                    If My.Computer.FileSystem.FileExists(ACCFolder & "\" & wTarget & wExt) Then
+                                        If My.Computer.FileSystem.FileExists(ACCFolder & "\" & wTarget & "_1" & wExt) Then
+                                            My.Computer.FileSystem.RenameFile(ACCFolder & "\" & wTarget & "_1" & wExt, wTarget & "_2" & wExt)
                                         Else
-                                            My.Computer.FileSystem.RenameFile(ACCFolder & "\" & wTarget & ".TIF", wTarget & "_1.TIF")
+                                            My.Computer.FileSystem.RenameFile(ACCFolder & "\" & wTarget & wExt, wTarget & "_1" & wExt)
                                         End If
                                     Else
-                                        My.Computer.FileSystem.MoveFile(ORGFolder & "\" & wTarget & ".TIF", ACCFolder & "\" & wTarget & ".TIF")
+                                        My.Computer.FileSystem.MoveFile(ORGFolder & "\" & wTarget & wExt, ACCFolder & "\" & wTarget & wExt)
                                     End If
                                     ' This leaves only the image loop; the row loop goes on with
                                     ' the next household.

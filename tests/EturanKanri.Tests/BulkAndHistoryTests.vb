@@ -51,7 +51,7 @@ Public Class BulkAndHistoryTests
                                       act(f)
                                   Catch ex As Exception
                                       mError = ex
-                                      f.Close()
+                                      f.DialogResult = DialogResult.Cancel
                                   End Try
                               End Sub)
             End If
@@ -337,13 +337,13 @@ Public Class BulkAndHistoryTests
         実行("UPDATE 受付.dbo.[項目名] SET [翻訳２]='0,0',[属性１]='400,200' WHERE [項目種別コード]='63'")
         Dim strFolder() As String = {"元", "変更済", "受付済"}.Select(Function(x) Directory.CreateDirectory(Path.Combine(mFolder, x)).FullName).ToArray
         Dim writer As New ZXing.BarcodeWriter With {.Format = ZXing.BarcodeFormat.CODE_39, .Options = New ZXing.Common.EncodingOptions With {.Width = 360, .Height = 120}}
-        For Each str As String() In {New String() {"scan1.tif", "0000501"}, New String() {"scan2.tif", "0000502"}, New String() {"scan3.tif", Nothing}}
+        For Each str As String() In {New String() {"scan1.jpg", "0000501"}, New String() {"scan2.jpg", "0000502"}, New String() {"scan3.jpg", Nothing}}
             Using bmp As New Drawing.Bitmap(400, 200)
                 Using g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp)
                     g.Clear(Drawing.Color.White)
                     If str(1) IsNot Nothing Then g.DrawImage(writer.Write(str(1)), 20, 40)
                 End Using
-                bmp.Save(Path.Combine(strFolder(0), str(0)), Drawing.Imaging.ImageFormat.Tiff)
+                bmp.Save(Path.Combine(strFolder(0), str(0)), Drawing.Imaging.ImageFormat.Jpeg)
             End Using
         Next
         メニューから("cmd画像受付", "frm画像受付",
@@ -357,7 +357,7 @@ Public Class BulkAndHistoryTests
                          押す(f, {"btnSelect", "btnSelect2", "btnSelect3"}(i))
                      Next
                      DirectCast(f.Controls.Find("optSyori2", True)(0), RadioButton).Checked = True
-                     DirectCast(f.Controls.Find("optType1", True)(0), RadioButton).Checked = True
+                     DirectCast(f.Controls.Find("optType2", True)(0), RadioButton).Checked = True
                      mDialogs("frm受付一括更新") = Sub(d)
                                                    ' 開いた一括受付が前面になった時(Activated)に画像のバーコードを読む。ウィンドウマネージャの無い所ではここで起こす
                                                    GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, {EventArgs.Empty})
@@ -369,12 +369,12 @@ Public Class BulkAndHistoryTests
                      f.Close()
                  End Sub)
         Assert.Contains("2/3のファイル名を変更しました", mMessages)
-        Assert.Equal({"scan3.tif"}, Directory.GetFiles(strFolder(0)).Select(Function(x) Path.GetFileName(x)))
-        Assert.Equal({"0000501.TIF", "0000502.TIF"}, Directory.GetFiles(strFolder(2)).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x))
+        Assert.Equal({"scan3.jpg"}, Directory.GetFiles(strFolder(0)).Select(Function(x) Path.GetFileName(x)))
+        Assert.Equal({"0000501.JPG", "0000502.JPG"}, Directory.GetFiles(strFolder(2)).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x))
         Assert.Equal("4|4", 給付(501, "[状態フラグ]") & "|" & 給付(502, "[状態フラグ]"))
         Dim strLog As String = File.ReadAllText(Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Log"), "申請書イメージ読取エラー*.log").Max, Text.Encoding.Default)
-        Assert.Contains("バーコード読取エラー：" & Path.Combine(strFolder(0), "scan3.tif"), strLog)
-        Assert.Equal("0000501.TIF", 値("SELECT [申請書画像ファイル名] FROM 受給者.dbo.[個人情報] WHERE [個人番号]=1001"))
+        Assert.Contains("バーコード読取エラー：" & Path.Combine(strFolder(0), "scan3.jpg"), strLog)
+        Assert.Equal("0000501.JPG", 値("SELECT [申請書画像ファイル名] FROM 受給者.dbo.[個人情報] WHERE [個人番号]=1001"))
         Assert.Equal(DBNull.Value, 値("SELECT [申請書画像ファイル名] FROM 受給者.dbo.[個人情報] WHERE [個人番号]=1002"))
     End Sub
 
