@@ -23,7 +23,7 @@ Public Class ReceptionTests
              "(0,0,501,'0000501',501,1001,2,25000,1,'2015/04/01',NULL),(0,0,502,'0000502',502,1003,1,10000,1,'2015/04/01',NULL)," &
              "(0,0,503,'0000503',503,1004,1,10000,8,'2015/04/01','0'),(0,0,504,'0000504',504,1005,1,10000,1,'2015/04/01',NULL)")
         実行("INSERT INTO 受付.dbo.[振込情報] ([種別コード],[国籍区分],[世帯コード],[支給方法区分],[金融機関コード],[支店コード],[口座種類コード],[口座番号],[口座名義人カナ],[削除フラグ]) VALUES (0,0,503,'1',5,1,'1',1234567,N'ﾌﾘｺﾐ ｻﾌﾞﾛｳ','0')")
-        実行("INSERT INTO 受付.dbo.[銀行マスタ] VALUES ('0005','001',N'三菱銀行',N'本店'),('0005','002',N'三菱銀行',N'渋谷支店'),('0009','001',N'住友銀行',N'本店')")
+        実行("INSERT INTO 受付.dbo.[銀行マスタ] VALUES ('0005','001',N'三菱銀行',N'本店'),('0005','002',N'三菱銀行',N'渋谷支店'),('0009','001',N'住友銀行',N'本店'),('0009','002',N'住友銀行',N'渋谷支店')")
         ' メニューが作る機能フラグ(受付・審査OK・審査NG・支給区分選択)を使う設定にする
         Using menu As New frmメインメニュー
             menu.Show()
@@ -83,8 +83,10 @@ Public Class ReceptionTests
         DirectCast(部品(frm, strName), Button).PerformClick()
     End Sub
 
-    ''' <summary>キーを押す(画面ならファンクションキー、入力欄なら Enter)。</summary>
+    ''' <summary>キーを押す(画面ならファンクションキー、入力欄なら Enter)。利用者の押したキーと同じく、画面のキー処理(AcceptButton など)が取らなかったときだけ KeyDown に届く。</summary>
     Private Shared Sub キー(ByVal ctl As Control, ByVal key As Keys)
+        Dim msg As Message = Message.Create(ctl.Handle, &H100, New IntPtr(key), IntPtr.Zero)
+        If ctl.PreProcessMessage(msg) Then Exit Sub
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {New KeyEventArgs(key)})
     End Sub
 
@@ -240,18 +242,21 @@ Public Class ReceptionTests
 
     <Fact>
     Public Sub J09_口座情報入力の3画面は口座を登録し口座登録済にする_銀行と支店は検索画面から選べる()
-        mDialogs("frm銀行検索") = Sub(d) 押す(d, "btnOK")
-        mDialogs("frm銀行支店検索") = Sub(d)
-                                      Dim dgv As DataGridView = DirectCast(部品(d, "dgvList"), DataGridView)
-                                      dgv.CurrentCell = dgv.Rows(1).Cells(0)
-                                      押す(d, "btnOK")
-                                  End Sub
+        ' 検索画面の名称欄で Enter を押すと絞り込み、決定で一覧の行を選ぶ
+        For Each strPair As String() In {New String() {"frm銀行検索", "住友"}, New String() {"frm銀行支店検索", "渋谷"}}
+            Dim strKey As String = strPair(1)
+            mDialogs(strPair(0)) = Sub(d)
+                                       入力(d, "txtKey", strKey)
+                                       キー(部品(d, "txtKey"), Keys.Enter)
+                                       押す(d, "btnOK")
+                                   End Sub
+        Next
         画面("cmd口座情報入力", "frm口座情報入力", "0000501",
            Sub(f)
                選ぶ(f, "rdoSupplyWayBank", True)
                選ぶ(f, "rdoBankItem0", True)
                キー(部品(f, "txtBankNameNo"), Keys.Enter)
-               Assert.Equal("三菱銀行 渋谷支店", 部品(f, "lblBankName").Text & " " & 部品(f, "lblBranchName").Text)
+               Assert.Equal("住友銀行 渋谷支店", 部品(f, "lblBankName").Text & " " & 部品(f, "lblBranchName").Text)
                入力(f, "txtAccountNo", "1234567", "txtAccountName", "ｷｭｳﾌ ﾀﾛｳ")
                押す(f, "btnAccept")
            End Sub)
@@ -267,7 +272,7 @@ Public Class ReceptionTests
                押す(f, "btnAccept")
            End Sub)
         Dim str項目 As String = "[支給方法区分],[金融機関コード],[支店コード],[口座種類コード],[口座番号]"
-        Assert.Equal("1|5|2|1|1234567", 行("受付.dbo.[振込情報]", "[世帯コード]=501", str項目))
+        Assert.Equal("1|9|2|1|1234567", 行("受付.dbo.[振込情報]", "[世帯コード]=501", str項目))
         Assert.Equal("1|9|1|2|7654321", 行("受付.dbo.[振込情報]", "[世帯コード]=502", str項目))
         Assert.Equal("2|9900|10170||87654321", 行("受付.dbo.[振込情報]", "[世帯コード]=504", str項目))
         For Each lng As Long In {501, 502, 504}
