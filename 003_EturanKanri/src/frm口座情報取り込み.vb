@@ -168,7 +168,7 @@ Public Class frm口座情報取り込み
             End If
             If blnデータ相違 Then
                 ' 登録済みの口座と違う口座で更新した(登録はする)
-                objログ.ログ出力(False, intLine + 1, -1, "", str項目, obj振込.エラー内容, True)
+                objログ.ログ出力(False, intLine + 1, -1, "", str項目, obj振込.エラー内容, True, True)
             End If
             m登録件数 += 1
         Next
