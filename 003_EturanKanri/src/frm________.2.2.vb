@@ -915,6 +915,10 @@ Partial Public Class frm閲覧名簿抄本出力
 	Private Sub 画面初期設定(ByVal str閲覧方法CD As String)
 		Dim pnl表示 As Panel = pnl抄本
 		Dim pnl非表示 As Panel = pnl個人
+		' The designer checks both radios (they sit in different panels), so both are set here.
+		opt抽出方式_個人.Checked = False
+		opt抽出方式_抄本.Checked = False
+		txtカナ氏名.Text = ""
 
 		opt抽出人数_限定なし.Checked = True
 		If str閲覧方法CD = "02" Then

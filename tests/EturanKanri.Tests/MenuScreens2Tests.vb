@@ -1,5 +1,5 @@
 ''' <summary>
-''' メニューのデータ連携・帳票出力の画面(ホストデータ取り込み、口座データ取り込み、給付情報作成、振込データ出力、帳票)。
+''' メニューのデータ連携・帳票出力の画面(ホストデータ取り込み、口座データ取り込み、給付情報作成、振込データ出力、帳票)と閲覧名簿抄本出力。
 ''' 画面を開いてボタンを押し、出るメッセージには「はい」で答える。大域変数を使うので1クラスで順に実行する。
 ''' </summary>
 Public Class MenuScreens2Tests
@@ -15,10 +15,6 @@ Public Class MenuScreens2Tests
 
     ''' <summary>画面を出してボタンを押す。その間に出たメッセージボックスは「はい」で閉じ、文を mMessages に残す。</summary>
     Private Sub 押す(ByVal frm As Form, ByVal strボタン As String)
-        frm.Show()
-        Application.DoEvents()
-        Dim btn As Button = DirectCast(frm.Controls.Find(strボタン, True)(0), Button)
-        btn.Enabled = True
         Dim tmr As New Timer With {.Interval = 20}
         AddHandler tmr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
@@ -28,6 +24,10 @@ Public Class MenuScreens2Tests
                                  Next
                              End Sub
         tmr.Start()
+        frm.Show()
+        Application.DoEvents()
+        Dim btn As Button = DirectCast(frm.Controls.Find(strボタン, True)(0), Button)
+        btn.Enabled = True
         btn.PerformClick()
         tmr.Stop()
         tmr.Dispose()
@@ -117,6 +117,24 @@ Public Class MenuScreens2Tests
         Next
         ' 登録済みと違う口座の行も登録はするので、強制登録不可とは書かない
         Assert.Matches("\t行2 \t.*\r?\n.*取り込みデータと相違あり", strLog)
+    End Sub
+
+    <Fact>
+    Public Sub 閲覧名簿抄本出力は抄本の申出を開くと申出の範囲で名簿を検索する()
+        ' 名簿の DB は無いので、申出・閲覧者・閲覧範囲・詳細設定の表だけを作る
+        実行("CREATE TABLE E_SENSIN (s_sday VARCHAR(8), s_renban INT, s_ku VARCHAR(2), s_houcd VARCHAR(2), s_mna NVARCHAR(40), s_mad NVARCHAR(40), s_sna NVARCHAR(40), s_sad NVARCHAR(40), s_mokuteki NVARCHAR(40), s_hanni NVARCHAR(40))")
+        実行("CREATE TABLE E_SENETU (e_sday VARCHAR(8), e_renban INT, e_erenban INT, e_name NVARCHAR(40), e_ad NVARCHAR(40))")
+        実行("CREATE TABLE E_SENHAN (h_sday VARCHAR(8), h_renban INT, h_hannikbn VARCHAR(1), h_hannicd VARCHAR(10))")
+        For Each strView As String In {"vSENCOM_投票区", "vSENCOM_町丁目", "vSENCOM_詳細設定"}
+            実行("CREATE TABLE " & strView & " (c_key VARCHAR(10), c_data NVARCHAR(40), c_sb1 NVARCHAR(40))")
+        Next
+        実行("INSERT INTO E_SENSIN VALUES ('20150401', 1, '01', '01', N'申出者', N'本町', N'責任者', N'本町', N'調査', N'全域')")
+        実行("INSERT INTO E_SENHAN VALUES ('20150401', 1, '1', '001')")
+
+        押す(New frm閲覧名簿抄本出力 With {.申請日 = "20150401", .申請連番 = "1"}, "cmd検索")
+
+        ' 開いた時と検索ボタンの2回とも、入力を求めずに名簿の検索まで進む(ここでは名簿の表が無いと知らせる)
+        Assert.Equal({"名簿データの検索でエラーが発生しました。", "名簿データの検索でエラーが発生しました。"}, mMessages.Select(Function(m) m.Split(vbCr)(0)))
     End Sub
 
     <Fact>
