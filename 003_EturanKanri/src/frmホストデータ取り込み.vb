@@ -13,15 +13,23 @@ Public Class frmホストデータ取り込み
     ''' <summary>取り込むデータの種別</summary>
     Private m取り込みデータ種別 As Cホストデータ管理.取り込みデータ種別enum
 
+    ''' <summary>取り込めなかった行があったときの終了メッセージの文</summary>
+    Protected mエラー行の説明 As String = "取り込めない行がありました。"
+
     Public Sub New(ByVal p取り込みデータ種別 As Cホストデータ管理.取り込みデータ種別enum)
+        Me.New(If(p取り込みデータ種別 = Cホストデータ管理.取り込みデータ種別enum.住基異動データ, "異動データ取り込み", "ホストデータ取り込み"))
+        m取り込みデータ種別 = p取り込みデータ種別
+    End Sub
+
+    ''' <summary>
+    ''' 画面名(見出しとログ名)を付けて画面を作る。口座データ取り込みは、この画面の 取り込み実行 だけを替えて使う。
+    ''' </summary>
+    Protected Sub New(ByVal str画面名 As String)
 
         ' この呼び出しは、Windows フォーム デザイナで必要です。
         InitializeComponent()
 
-        m取り込みデータ種別 = p取り込みデータ種別
-        If m取り込みデータ種別 = Cホストデータ管理.取り込みデータ種別enum.住基異動データ Then
-            Me.Label1.Text = "異動データ取り込み"
-        End If
+        Me.Label1.Text = str画面名
         Me.Text &= "　" & Me.Label1.Text
     End Sub
 
@@ -70,22 +78,37 @@ Public Class frmホストデータ取り込み
         objログ.文字エンコーディング = Cテキストベース.EncodingEnum.UTF8
         objログ.Is論理エラーログ出力 = True
 
-        Dim objホスト As New Cホストデータ管理
-        Dim b As Boolean = objホスト.取り込み(strファイル, objログ)
+        Dim strエラー As String = String.Empty
+        Dim str件数 As String = String.Empty
+        Dim intエラー件数 As Integer = 0
+        Dim b As Boolean = 取り込み実行(strファイル, objログ, strエラー, str件数, intエラー件数)
 
         Me.cmd戻る.Enabled = True
         cmd取り込み.Enabled = True
         Me.Cursor = System.Windows.Forms.Cursors.Default
-        job_msg.Text = "新規 " & objホスト.新規件数 & "件　更新 " & objホスト.更新件数 & "件　エラー " & objホスト.エラー件数 & "件"
+        job_msg.Text = str件数
         If b = False Then
-            メッセージ表示_エラー(メッセージ編集(Label1.Text & "処理でエラーが発生しました", objホスト.エラー内容), "")
-        ElseIf objホスト.エラー件数 > 0 Then
-            メッセージ表示_警告(Label1.Text & "処理が終了しました" & vbCrLf & job_msg.Text & vbCrLf & "取り込めない行がありました。ログファイルを確認してください。", "")
+            メッセージ表示_エラー(メッセージ編集(Label1.Text & "処理でエラーが発生しました", strエラー), "")
+        ElseIf intエラー件数 > 0 Then
+            メッセージ表示_警告(Label1.Text & "処理が終了しました" & vbCrLf & job_msg.Text & vbCrLf & mエラー行の説明 & "ログファイルを確認してください。", "")
         Else
             メッセージ表示_情報(Label1.Text & "処理が終了しました" & vbCrLf & job_msg.Text, "")
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' ファイルを取り込み、件数の表示(str件数)と取り込めなかった行の数を返す。DBエラーなどで止まれば False(strエラー に理由)。
+    ''' </summary>
+    Protected Overridable Function 取り込み実行(ByVal strファイル As String, ByVal objログ As Cホストデータ取り込みログ, ByRef strエラー As String,
+                                          ByRef str件数 As String, ByRef intエラー件数 As Integer) As Boolean
+        Dim objホスト As New Cホストデータ管理
+        Dim b As Boolean = objホスト.取り込み(strファイル, objログ)
+        strエラー = objホスト.エラー内容
+        str件数 = "新規 " & objホスト.新規件数 & "件　更新 " & objホスト.更新件数 & "件　エラー " & objホスト.エラー件数 & "件"
+        intエラー件数 = objホスト.エラー件数
+        Return b
+    End Function
 
     Protected Overrides Sub SetModeImage()
         If mdlメイン.gSystemMode = 0 Then
