@@ -312,7 +312,6 @@ Public Class frm銀行マスタ
 
     ''' <summary>銀行コードの支店を一覧にする(銀行コードが空なら先頭から LIST_MAX_COUNT 件)</summary>
     Private Sub 銀行一覧表示()
-        Me.dgvList.Rows.Clear()
         Dim strSql As String = "SELECT TOP " & LIST_MAX_COUNT.ToString & " [銀行コード],[銀行名],[支店コード],[支店名] FROM " & Me.TableAccept("銀行マスタ")
         Dim values As New List(Of Object)
         Dim intBank As Integer
@@ -321,23 +320,11 @@ Public Class frm銀行マスタ
             values.Add(intBank)
         End If
         strSql &= " ORDER BY [銀行コード],[支店コード];"
-        Dim rs As ADODB.Recordset = Nothing
         Dim strError As String = Nothing
-        If Not パラメータ付き実行(strSql, rs, strError, values.ToArray) Then
+        If Not 一覧に読み込む(Me.dgvList, strSql, strError, values.ToArray) Then
             Me.ShowErrorMessageDB("銀行マスタの検索中にエラーが発生しました。", strError)
             Exit Sub
         End If
-        Try
-            Do Until rs.EOF
-                Me.dgvList.Rows.Add(Me.GetDBString(rs.Fields("銀行コード").Value), Me.GetDBString(rs.Fields("銀行名").Value), _
-                                    Me.GetDBString(rs.Fields("支店コード").Value), Me.GetDBString(rs.Fields("支店名").Value))
-                rs.MoveNext()
-            Loop
-        Catch ex As Exception
-            Me.ShowErrorMessageDB("銀行マスタの検索中にエラーが発生しました。", ex.Message)
-        Finally
-            rs.Close()
-        End Try
     End Sub
 
     ' 選んだ行を入力欄に写す

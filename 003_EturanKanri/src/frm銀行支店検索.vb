@@ -43,7 +43,6 @@ Public Class frm銀行支店検索
 
     ' 支店名に入力文字を含む支店を一覧にする
     Private Sub searchBranch()
-        Me.dgvList.Rows.Clear()
         Dim strSql As String = "SELECT TOP " & LIST_MAX_COUNT.ToString & " [銀行コード],[銀行名],[支店コード],[支店名] FROM " & _
                                Me.TableAccept("銀行マスタ") & " WHERE [支店名] LIKE ?"
         Dim values As New List(Of Object) From {"%" & Me.txtKey.Text.Trim & "%"}
@@ -53,23 +52,11 @@ Public Class frm銀行支店検索
             values.Add(intBank)
         End If
         strSql &= " ORDER BY [銀行コード],[支店コード];"
-        Dim rs As ADODB.Recordset = Nothing
         Dim strError As String = Nothing
-        If Not パラメータ付き実行(strSql, rs, strError, values.ToArray) Then
+        If Not 一覧に読み込む(Me.dgvList, strSql, strError, values.ToArray) Then
             Me.ShowErrorMessageDB("銀行マスタの検索中にエラーが発生しました。", strError)
             Exit Sub
         End If
-        Try
-            Do Until rs.EOF
-                Me.dgvList.Rows.Add(Me.GetDBString(rs.Fields("銀行コード").Value), Me.GetDBString(rs.Fields("銀行名").Value), _
-                                    Me.GetDBString(rs.Fields("支店コード").Value), Me.GetDBString(rs.Fields("支店名").Value))
-                rs.MoveNext()
-            Loop
-        Catch ex As Exception
-            Me.ShowErrorMessageDB("銀行マスタの検索中にエラーが発生しました。", ex.Message)
-        Finally
-            rs.Close()
-        End Try
         If Me.dgvList.RowCount = 0 Then Me.ShowErrorMessageCommon("該当する支店がありません。", Me.Text)
     End Sub
 

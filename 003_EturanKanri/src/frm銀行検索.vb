@@ -36,25 +36,13 @@ Public Class frm銀行検索
 
     ' 名称に入力文字を含む金融機関を一覧にする
     Private Sub searchBank()
-        Me.dgvList.Rows.Clear()
         Dim strSql As String = "SELECT [銀行コード],MIN([銀行名])AS[銀行名] FROM " & Me.TableAccept("銀行マスタ") & _
                                " WHERE [銀行名] LIKE ? GROUP BY [銀行コード] ORDER BY [銀行コード];"
-        Dim rs As ADODB.Recordset = Nothing
         Dim strError As String = Nothing
-        If Not パラメータ付き実行(strSql, rs, strError, "%" & Me.txtKey.Text.Trim & "%") Then
+        If Not 一覧に読み込む(Me.dgvList, strSql, strError, "%" & Me.txtKey.Text.Trim & "%") Then
             Me.ShowErrorMessageDB("銀行マスタの検索中にエラーが発生しました。", strError)
             Exit Sub
         End If
-        Try
-            Do Until rs.EOF
-                Me.dgvList.Rows.Add(Me.GetDBString(rs.Fields("銀行コード").Value), Me.GetDBString(rs.Fields("銀行名").Value))
-                rs.MoveNext()
-            Loop
-        Catch ex As Exception
-            Me.ShowErrorMessageDB("銀行マスタの検索中にエラーが発生しました。", ex.Message)
-        Finally
-            rs.Close()
-        End Try
         If Me.dgvList.RowCount = 0 Then Me.ShowErrorMessageCommon("該当する金融機関がありません。", Me.Text)
     End Sub
 

@@ -46,4 +46,32 @@ Friend Module mdl画面SQL
         End Try
     End Function
 
+    '''-------------------------------------------------------------------
+    '''<summary>
+    '''  一覧を空にし、パラメータ付きの SELECT の結果を列の順に一覧の行にする。</summary>
+    '''<param name="dgv">一覧</param>
+    '''<param name="strSql">? を値の位置に置いた SQL</param>
+    '''<param name="strエラー内容">失敗時の理由</param>
+    '''<param name="values">? に当てはめる値</param>
+    '''<returns>成功したらTrue</returns>
+    '''-------------------------------------------------------------------
+    Friend Function 一覧に読み込む(ByVal dgv As DataGridView, ByVal strSql As String, ByRef strエラー内容 As String, _
+                                   ByVal ParamArray values() As Object) As Boolean
+        dgv.Rows.Clear()
+        Dim rs As ADODB.Recordset = Nothing
+        If Not パラメータ付き実行(strSql, rs, strエラー内容, values) Then Return False
+        Try
+            Do Until rs.EOF
+                dgv.Rows.Add(Enumerable.Range(0, rs.Fields.Count).Select(Function(i) gobjDBRelate.GetDBString(rs.Fields(i).Value)).ToArray)
+                rs.MoveNext()
+            Loop
+            Return True
+        Catch ex As Exception
+            strエラー内容 = ex.Message
+            Return False
+        Finally
+            rs.Close()
+        End Try
+    End Function
+
 End Module
