@@ -187,7 +187,7 @@ Public Class PrintingTests
         frm.Show()
         Application.DoEvents()
         ' 利用者と同じく F7 キーを押す(使えないボタンならキーも効かない)
-        GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {New KeyEventArgs(Keys.F7)})
+        キー(frm, Keys.F7)
         frm.Close()
 
         Dim strLabel As String = 帳票().Single

@@ -83,13 +83,6 @@ Public Class ReceptionTests
         DirectCast(部品(frm, strName), Button).PerformClick()
     End Sub
 
-    ''' <summary>キーを押す(画面ならファンクションキー、入力欄なら Enter)。利用者の押したキーと同じく、画面のキー処理(AcceptButton など)が取らなかったときだけ KeyDown に届く。</summary>
-    Private Shared Sub キー(ByVal ctl As Control, ByVal key As Keys)
-        Dim msg As Message = Message.Create(ctl.Handle, &H100, New IntPtr(key), IntPtr.Zero)
-        If ctl.PreProcessMessage(msg) Then Exit Sub
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {New KeyEventArgs(key)})
-    End Sub
-
     Private Shared Sub 選ぶ(ByVal frm As Form, ByVal strName As String, ByVal blnValue As Boolean)
         Dim ctl As Control = 部品(frm, strName)
         If TypeOf ctl Is CheckBox Then DirectCast(ctl, CheckBox).Checked = blnValue Else DirectCast(ctl, RadioButton).Checked = blnValue

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 各テストクラスが共通に使う手続き：一時フォルダのデータベースで起動し、読み書きし、最後に閉じて消す。出たメッセージの文を読む。
+''' 各テストクラスが共通に使う手続き：一時フォルダのデータベースで起動し、読み書きし、最後に閉じて消す。出たメッセージの文を読む。キーを押す。
 ''' </summary>
 Friend Module TestDatabase
 
@@ -47,5 +47,12 @@ Friend Module TestDatabase
     Friend Function メッセージの文(ByVal f As Form) As String
         Return CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
     End Function
+
+    ''' <summary>キーを押す(画面ならファンクションキー、入力欄なら Enter)。利用者の押したキーと同じく、画面のキー処理(AcceptButton など)が取らなかったときだけ KeyDown に届く。</summary>
+    Friend Sub キー(ByVal ctl As Control, ByVal key As Keys)
+        Dim msg As Message = Message.Create(ctl.Handle, &H100, New IntPtr(key), IntPtr.Zero)
+        If ctl.PreProcessMessage(msg) Then Exit Sub
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {New KeyEventArgs(key)})
+    End Sub
 
 End Module
