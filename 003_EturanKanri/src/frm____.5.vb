@@ -722,6 +722,23 @@ Partial Public Class frm個別受付
         End If
 
         If bolResult Then
+            Me.objFunction(4).EnabledNormal = True
+            Me.objFunction(5).EnabledNormal = True
+            Me.objFunction(5).EnabledNormal = False
+            Me.objFunction(6).EnabledNormal = True
+            Me.objFunction(7).EnabledNormal = True
+
+            ' Secret functions are enabled only for slots that have a secret view, such as the
+            ' correction text set for database-updating users on load.
+            If Me.objFunction(5).HasSecretView Then
+                Me.objFunction(5).EnabledSecret = True
+            End If
+            If Me.objFunction(9).HasSecretView Then
+                Me.objFunction(9).EnabledSecret = True
+            End If
+        End If
+
+        If bolResult Then
             Me.DoSearch_SetControl()        ' 画面ボタンの有効化
         End If
 
@@ -759,22 +776,6 @@ Partial Public Class frm個別受付
             ' path is stored for the household.
             If Not Me.objFunction(8).EnabledNormal AndAlso SAVE_IMAGE_DIRECTRY_PATH IsNot Nothing AndAlso SAVE_IMAGE_DIRECTRY_PATH.Trim <> String.Empty Then
                 Me.objFunction(8).EnabledNormal = True
-            End If
-        End If
-        If bolResult Then
-            Me.objFunction(4).EnabledNormal = True
-            Me.objFunction(5).EnabledNormal = True
-            Me.objFunction(5).EnabledNormal = False
-            Me.objFunction(6).EnabledNormal = True
-            Me.objFunction(7).EnabledNormal = True
-
-            ' Secret functions are enabled only for slots that have a secret view, such as the
-            ' correction text set for database-updating users on load.
-            If Me.objFunction(5).HasSecretView Then
-                Me.objFunction(5).EnabledSecret = True
-            End If
-            If Me.objFunction(9).HasSecretView Then
-                Me.objFunction(9).EnabledSecret = True
             End If
         End If
 

@@ -224,6 +224,24 @@ Public Class ReceptionTests
     End Sub
 
     <Fact>
+    Public Sub 審査OKのF7とF8は基底の既定値でなく審査OKの規則で使えるようになる()
+        実行("UPDATE 受付.dbo.[定額給付情報] SET [状態フラグ]=4 WHERE [世帯コード]=502")
+        画面("cmd審査OK", "frm審査OK", "0000503",
+           Sub(f)
+               ' 振込済(状態8)の世帯は審査OKできないので F8 も使えない
+               Assert.False(部品(f, "btnF08").Enabled)
+               ' F7(交付通知書)は状態5～7で審査OK、支給方法1～3の世帯だけ
+               部品(f, "txtBarcode").Text = "0000502"
+               キー(部品(f, "txtBarcode"), Keys.Enter)
+               Assert.False(部品(f, "btnF07").Enabled)
+               実行("UPDATE 受付.dbo.[定額給付情報] SET [状態フラグ]=7 WHERE [世帯コード]=503")
+               部品(f, "txtBarcode").Text = "0000503"
+               キー(部品(f, "txtBarcode"), Keys.Enter)
+               Assert.True(部品(f, "btnF07").Enabled)
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub J08_審査NGは不備理由と審査結果1を登録する()
         画面("cmd審査NG", "frm審査NG", "0000501",
            Sub(f)
