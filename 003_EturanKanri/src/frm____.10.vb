@@ -217,6 +217,7 @@ Public Class frm画像受付
                     _frm受付一括更新.ORGFolder = PutFolder
                     _frm受付一括更新.ACCFolder = AccFolder
                     _frm受付一括更新.ShowDialog(Me)
+                    _frm受付一括更新.Dispose()
                 Else
                     Me.ShowErrorMessageCommon("名前変更済画像ファイル情報が取得できません", cTitle, MessageBoxIcon.Error)
                 End If
