@@ -543,10 +543,6 @@ namespace ExcelCreator6
                 return;
             }
 
-            // The handle is reset before the PDF file is opened, so a failure to create that file
-            // still leaves the component with no open book.
-            m_hBook = -1;
-
             System.IO.FileStream fs;
             try
             {
@@ -565,6 +561,10 @@ namespace ExcelCreator6
                 SetError(xlErrorNo.errSaveAbort);
                 return;
             }
+
+            // The handle is reset once the PDF file is opened, so a failure to create that file
+            // leaves the book open for a later close call.
+            m_hBook = -1;
 
             // Closeメソッドを呼ぶとPDFStreamは閉じられてしまうので使わない
             _CloseBook(mode, bDelete, 0, false, fs);
@@ -686,8 +686,6 @@ namespace ExcelCreator6
                 return;
             }
 
-            m_hBook = -1;
-
             System.IO.FileStream fs;
             try
             {
@@ -703,6 +701,8 @@ namespace ExcelCreator6
                 SetError(xlErrorNo.errSaveAbort);
                 return;
             }
+
+            m_hBook = -1;
 
             // Closeメソッドを呼ぶとExcelStream、PDFStreamは閉じられてしまうので使わない
             _CloseBook(mode, 0, false, ExcelStream, fs);
@@ -2594,11 +2594,11 @@ namespace ExcelCreator6
 			{
 				//トゥイップ
 				case xlScaleMode.xsmTwips:
-					return (int)((dblValue * 2540) / 1440);
+					return (int)(dblValue * 96 / 1440);
 				
 				//ポイント
 				case xlScaleMode.xsmPoint:
-					return (int)((dblValue * 2540) / 72);
+					return (int)(dblValue * 96 / 72);
 
 				//インチ
 				case xlScaleMode.xsmInch:
