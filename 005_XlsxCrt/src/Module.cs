@@ -2754,25 +2754,25 @@ internal partial class Module
         else
         {
             // For digit above 1 the scale is limit^digit, for example 100^2 = 10000 at digit 2, so
-            // the int products grow quickly with digit.
+            // the products grow quickly with digit.
             scale = (int) pow((double) limit, digit);
         }
-        int bestRemainder = scale * 100;
+        long bestRemainder = scale * 100L;
         int denominator = 0;
         int numerator = 0;
         int divisor = 2;
-        int scaled = (int) (dbl * (scale * 100));
+        long scaled = (long) (dbl * (scale * 100L));
         // Values whose scaled form is 0 or negative give 0/0.
         if (scaled > 0)
         {
             while (divisor < limit)
             {
-                int unit = (int) ((1.0 / divisor) * (scale * 100));
-                int quotient = scaled / unit;
-                int remainder = scaled % unit;
+                long unit = (long) ((1.0 / divisor) * (scale * 100L));
+                long quotient = scaled / unit;
+                long remainder = scaled % unit;
                 if ((remainder == 0) && (quotient != 0))
                 {
-                    numerator = quotient;
+                    numerator = (int) quotient;
                     denominator = divisor;
                     break;
                 }
@@ -2780,7 +2780,7 @@ internal partial class Module
                 // one.
                 if ((remainder <= bestRemainder) && (quotient != 0))
                 {
-                    numerator = quotient;
+                    numerator = (int) quotient;
                     denominator = divisor;
                     bestRemainder = remainder;
                 }
