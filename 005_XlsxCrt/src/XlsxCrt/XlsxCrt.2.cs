@@ -196,6 +196,7 @@ namespace XlsxCrt
                 SetError(xlErrorNo.errSheetNo);
                 return;
             }
+            if (count <= 0) count = 1;
             // Deleting every sheet, or a range past the end, is rejected so the book always keeps
             // at least one sheet.
             if (nSheetCount == count || sheetno + count > nSheetCount)
@@ -203,8 +204,6 @@ namespace XlsxCrt
                 SetError(xlErrorNo.errParam);
                 return;
             }
-
-            if (count <= 0) count = 1;
 
             int nDelCount = (nSheetCount - sheetno < count) ? nSheetCount - sheetno : count;
             xlErrorNo nError = xlErrorNo.errNoError;
@@ -1444,12 +1443,12 @@ namespace XlsxCrt
             {
                 CT_rgbColor* pColor = Module.ant(m_pBookInfo->pBook, i);
                 m_pPalettes[i] = (UInt32)Module.hexToUint(Module.ahq(&pColor->rgb));
-                // The parsed hex value has red in its high byte, so the low byte goes into the red
-                // argument of FromArgb. This appears to swap red and blue relative to GetPal.
+                // The parsed hex value has red in its high byte, so that byte goes into the red
+                // argument of FromArgb, matching GetPal.
                 colors[i] = System.Drawing.Color.FromArgb(255,
-                    (int)(m_pPalettes[i] & 0xff),
+                    (int)((m_pPalettes[i] >> 16) & 0xff),
                     (int)((m_pPalettes[i] >> 8) & 0xff),
-                    (int)((m_pPalettes[i] >> 16) & 0xff));
+                    (int)(m_pPalettes[i] & 0xff));
             }
             return colors;
         }
