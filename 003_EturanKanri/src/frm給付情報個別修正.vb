@@ -1904,7 +1904,7 @@ Public Class frm給付情報個別修正
         End If
 
         '加算対象
-        If gSystemMode = SystemMode.TEMPORARY_BENEFIT Then  '#960
+        If gSystemMode = SystemMode.TEMPORARY_BENEFIT Then
             Dim intC2 As Integer = Me.m加算対象項目(Index).Count
             If intC2 = 1 Then
                 'コンボとして表示するまでもない場合
@@ -1917,7 +1917,7 @@ Public Class frm給付情報個別修正
                 Me.cmbAddItem.SelectedIndex = 0
                 Me.cmbAddItem.Visible = True
             End If
-        End If     '#960
+        End If
 
         '住民日
         If Me.m住民日S(Index).Length > 0 Then
