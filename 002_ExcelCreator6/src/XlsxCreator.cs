@@ -24,11 +24,11 @@ namespace ExcelCreator6
 		/// <summary>
 		/// XlsView クラス
 		/// </summary>
-		private ExcelCreator6.XlsView m_XlsView2;
+		private ExcelCreator6.XlsView m_XlsView;
 		/// <summary>
 		/// XlsCell クラス
 		/// </summary>
-		private ExcelCreator6.XlsCell m_XLsView2;
+		private ExcelCreator6.XlsCell m_XlsCell;
 		/// <summary>
 		/// XlsPDFOption クラス
 		/// </summary>
@@ -104,8 +104,8 @@ namespace ExcelCreator6
 			}
 
 			// XlsView を生成
-			m_XlsView2 = new XlsView(this);
-			m_XLsView2 = new XlsCell(this);
+			m_XlsView = new XlsView(this);
+			m_XlsCell = new XlsCell(this);
 			
 			m_XlsPDFOption = new XlsPDFOption(this);
 
@@ -126,7 +126,7 @@ namespace ExcelCreator6
 		protected override void Dispose( bool disposing )
 		{
 			// Views are closed before the library object is disposed.
-			m_XlsView2.AllClose();
+			m_XlsView.AllClose();
 
 			// Matches the constructor: the library object exists only outside design mode.
 			if(!DesignMode)
@@ -1145,7 +1145,7 @@ namespace ExcelCreator6
         public void SizeFree(double Width, double Height, string strPaperName)
         {
             // Height is passed before width.
-            m_XlsxCrt.SetPaperSize(Height, Width, strPaperName, m_XlsView2.GetSelectedPrinter());
+            m_XlsxCrt.SetPaperSize(Height, Width, strPaperName, m_XlsView.GetSelectedPrinter());
             SetError(m_XlsxCrt.ErrorNo);
         }
         #endregion
@@ -1568,7 +1568,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.viewLegacyDraw = value;
+				m_XlsView.viewLegacyDraw = value;
 			}
 		}
 
@@ -2038,7 +2038,7 @@ namespace ExcelCreator6
 			// Selects the target cell in the library and returns the shared XlsCell, which always
 			// acts on the most recent selection.
 			m_XlsxCrt.Cell(cell);
-			return m_XLsView2;
+			return m_XlsCell;
 		}
 
 		/// <summary>
@@ -2051,7 +2051,7 @@ namespace ExcelCreator6
 		public XlsCell Cell(string cell, int cx, int cy)
 		{
 			m_XlsxCrt.Cell(cell, cx, cy);
-			return m_XLsView2;
+			return m_XlsCell;
 		}
 
 		/// <summary>
@@ -2064,7 +2064,7 @@ namespace ExcelCreator6
 		public XlsCell CellOff(string cell, int cx, int cy)
 		{
 			m_XlsxCrt.CellOff(cell, cx, cy);
-			return m_XLsView2;
+			return m_XlsCell;
 		}
 
 		/// <summary>
@@ -2076,7 +2076,7 @@ namespace ExcelCreator6
 		public XlsCell Pos(int sx, int sy)
 		{
 			m_XlsxCrt.Pos(sx, sy);
-			return m_XLsView2;
+			return m_XlsCell;
 		}
 
 		/// <summary>
@@ -2090,7 +2090,7 @@ namespace ExcelCreator6
 		public XlsCell Pos(int sx, int sy, int ex, int ey)
 		{
 			m_XlsxCrt.Pos(sx, sy, ex, ey);
-			return m_XLsView2;
+			return m_XlsCell;
 		}
 
 		/// <summary>
@@ -2104,7 +2104,7 @@ namespace ExcelCreator6
 		public XlsCell PosOff(int sx, int sy, int ex, int ey)
 		{
 			m_XlsxCrt.PosOff(sx, sy, ex, ey);
-			return m_XLsView2;
+			return m_XlsCell;
 		}
 
 		/// <summary>
@@ -2425,7 +2425,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.PDFTitle = value;
+				m_XlsView.PDFTitle = value;
 			}
 		}
 
@@ -2436,7 +2436,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.PDFAuthor = value;
+				m_XlsView.PDFAuthor = value;
 			}
 		}
 
@@ -2447,7 +2447,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.PDFSubject = value;
+				m_XlsView.PDFSubject = value;
 			}
 		}
 
@@ -2458,7 +2458,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.PDFCreator = value;
+				m_XlsView.PDFCreator = value;
 			}
 		}
 
@@ -2469,7 +2469,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.PDFProducer = value;
+				m_XlsView.PDFProducer = value;
 			}
 		}
 
@@ -2480,7 +2480,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.PDFImageType = value;
+				m_XlsView.PDFImageType = value;
 			}
 		}
 
@@ -2491,7 +2491,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.PDFEmbedFonts = value;
+				m_XlsView.PDFEmbedFonts = value;
 			}
 		}
 
@@ -2502,7 +2502,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.PDFQuality = value;
+				m_XlsView.PDFQuality = value;
 			}
 		}
 
@@ -2513,7 +2513,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.PDFIsReplaceYenSign = value;
+				m_XlsView.PDFIsReplaceYenSign = value;
 			}
 		}
 
@@ -2524,7 +2524,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.PDFIsRegacyFontStyle = value;
+				m_XlsView.PDFIsRegacyFontStyle = value;
 			}
 		}
 
@@ -2535,7 +2535,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.ApplyPrintArea = value;
+				m_XlsView.ApplyPrintArea = value;
 			}
 		}
 		
@@ -2546,7 +2546,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.OwnerPassword = value;
+				m_XlsView.OwnerPassword = value;
 			}
 		}
 
@@ -2557,7 +2557,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.UserPassword = value;
+				m_XlsView.UserPassword = value;
 			}
 		}
 
@@ -2568,7 +2568,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.PDFEncryptionType = value;
+				m_XlsView.PDFEncryptionType = value;
 			}
 		}
 
@@ -2579,7 +2579,7 @@ namespace ExcelCreator6
 		{
 			set
 			{
-				m_XlsView2.PDFPermit = value;
+				m_XlsView.PDFPermit = value;
 			}
 		}
 
@@ -2853,9 +2853,9 @@ namespace ExcelCreator6
 		private void SavePDF(string strFileName, System.IO.Stream strm, int nSheetCount, ulong uiID)
 		{
 			SetViewData(strFileName, nSheetCount, uiID);
-			m_XlsView2.ViewSavePDF(strm, nSheetCount);
+			m_XlsView.ViewSavePDF(strm, nSheetCount);
 			// Work files made for rendering are removed after the PDF is written.
-			m_XlsView2.DeleteWorkFile();
+			m_XlsView.DeleteWorkFile();
 		}
 
 		/// <summary>
@@ -2868,18 +2868,18 @@ namespace ExcelCreator6
 		{
 			// One view entry is set up for the book and one for each sheet, then data is loaded
 			// for each sheet index from 0 to nSheetCount-1.
-			m_XlsView2.InitViewData(true);
+			m_XlsView.InitViewData(true);
 			for(int i = 0; i < nSheetCount; i++)
 			{
-				m_XlsView2.InitViewData(false);
+				m_XlsView.InitViewData(false);
 			}
 
-			m_XlsView2.InitData();
+			m_XlsView.InitData();
 			for(int i = 0; i < nSheetCount; i++)
 			{
-				m_XlsView2.SetData(strFileName, "", i, "", uiID, false);
+				m_XlsView.SetData(strFileName, "", i, "", uiID, false);
 			}
-			m_XlsView2.TermData(true);
+			m_XlsView.TermData(true);
 		}
 		#endregion
 	}
