@@ -131,7 +131,9 @@ Public Class MenuScreens2Tests
         実行("INSERT INTO E_SENSIN VALUES ('20150401', 1, '01', '01', N'申出者', N'本町', N'責任者', N'本町', N'調査', N'全域')")
         実行("INSERT INTO E_SENHAN VALUES ('20150401', 1, '1', '001')")
 
-        押す(New frm閲覧名簿抄本出力 With {.申請日 = "20150401", .申請連番 = "1"}, "cmd検索")
+        Dim frm As New frm閲覧名簿抄本出力 With {.申請日 = "20150401", .申請連番 = "1"}
+        押す(frm, "cmd検索")
+        frm.Close()
 
         ' 開いた時と検索ボタンの2回とも、入力を求めずに名簿の検索まで進む(ここでは名簿の表が無いと知らせる)
         Assert.Equal({"名簿データの検索でエラーが発生しました。", "名簿データの検索でエラーが発生しました。"}, mMessages.Select(Function(m) m.Split(vbCr)(0)))
