@@ -46,13 +46,22 @@ Public Class Form1Tests
         File.Delete(Path.Combine(dir, "作成", "b.pdf"))
 
         ' The run starts on Form.Activated, which needs a window manager on the display (Xvfb has none).
-        Using wm = Process.Start(New ProcessStartInfo("matchbox-window-manager") With {.UseShellExecute = False})
-            ' Started as 003's IDirect2.CreatePDF starts it.
-            Using p = Process.Start(New ProcessStartInfo(Path.Combine(dir, "iDirect2.exe"), list & "," & design) With {.WorkingDirectory = dir})
-                Dim exited = p.WaitForExit(120000)
-                If Not exited Then p.Kill()
-                If Not wm.HasExited Then wm.Kill()
-                Assert.True(exited, "iDirect2.exe did not exit")
+        ' Both get an X server of their own, so that the other test hosts' windows can't take the activation.
+        Using x = Process.Start(New ProcessStartInfo("Xvfb", "-displayfd 1 -nolisten tcp") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim display = ":" & x.StandardOutput.ReadLine()
+            Dim wmInfo = New ProcessStartInfo("matchbox-window-manager") With {.UseShellExecute = False}
+            wmInfo.EnvironmentVariables("DISPLAY") = display
+            Using wm = Process.Start(wmInfo)
+                ' Started with the argument 003's IDirect2.CreatePDF gives it.
+                Dim info = New ProcessStartInfo(Path.Combine(dir, "iDirect2.exe"), list & "," & design) With {.WorkingDirectory = dir, .UseShellExecute = False}
+                info.EnvironmentVariables("DISPLAY") = display
+                Using p = Process.Start(info)
+                    Dim exited = p.WaitForExit(120000)
+                    If Not exited Then p.Kill()
+                    If Not wm.HasExited Then wm.Kill()
+                    x.Kill()
+                    Assert.True(exited, "iDirect2.exe did not exit")
+                End Using
             End Using
         End Using
         Assert.Equal(2, PageTexts(Path.Combine(dir, "作成", "a.pdf")).Length)
