@@ -281,6 +281,7 @@ Public Class Form1
                     th.Start()
                     th.Join()
                     If SW_PDF = False Then
+                        sr.Close()
                         GoTo Err_POT
                     End If
                 Loop
@@ -621,6 +622,8 @@ Err_POT:
 
         Dim sr As IO.StreamReader
         Dim Line As String
+        Dim fs As IO.FileStream = Nothing
+        Try
 
         Select Case sSize
             Case "A4横"
@@ -642,8 +645,8 @@ Err_POT:
         ' The output name is the CSV name with its last three characters replaced, so
         ' "C:\in\a.csv" gives "a.pdf". This assumes a three-character extension.
         Ff = iLeft(Ff, Ff.Length - 3) & "pdf"
-        writer = iTextSharp.text.pdf.PdfWriter.GetInstance(doc, _
-            New IO.FileStream(App & "作成\" & Ff, IO.FileMode.Create))
+        fs = New IO.FileStream(App & "作成\" & Ff, IO.FileMode.Create)
+        writer = iTextSharp.text.pdf.PdfWriter.GetInstance(doc, fs)
 
         ' Document オブジェクトを開く
         doc.Open()
@@ -693,6 +696,11 @@ Err_POT:
         ' Document オブジェクトを閉じる
         doc.Close()
         SW_PDF = True
+        Catch ex As Exception
+            sErr = ex.Message
+            If sr IsNot Nothing Then sr.Close()
+            If fs IsNot Nothing Then fs.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Draws the fixed layout of lines, fixed text and pictures on the current page.
@@ -731,8 +739,6 @@ Err_POT:
                     ' Draws 行数 + 1 copies, each 間隔 lower. 線 rows need numeric 間隔 and 行数, since
                     ' empty cells are not defaulted here.
                     For B2 = 0 To bNai(行数, i)
-                        pcb.MoveTo(CInt(bNai(X始, i)), CInt(bNai(Y始, i)) - Y_Gap * B2)
-                        pcb.LineTo(CInt(bNai(X終, i)), CInt(bNai(Y終, i)) - Y_Gap * B2)
                         ' Any colour value other than empty or "0" draws magenta.
                         If bNai(色, i) <> "0" And bNai(色, i) <> "" Then
                             pcb.SetCMYKColorStroke(0, 100, 0, 0)
@@ -745,6 +751,8 @@ Err_POT:
                             ' A pattern of 1000 on and 0 off gives a solid line.
                             pcb.SetLineDash(1000, 0)
                         End If
+                        pcb.MoveTo(CInt(bNai(X始, i)), CInt(bNai(Y始, i)) - Y_Gap * B2)
+                        pcb.LineTo(CInt(bNai(X終, i)), CInt(bNai(Y終, i)) - Y_Gap * B2)
                         pcb.Stroke()
                     Next
                 Case "固定文字"
@@ -881,8 +889,6 @@ Err_POT:
             ElseIf B(0) = "Z" AndAlso bNai(0, i) = "CSV-Z線" Then
                 pcb.SetLineWidth(CInt(bNai(線幅, i)))
 
-                pcb.MoveTo(CInt(bNai(X始, i)), CInt(bNai(Y始, i)) - CInt("0" & bNai(間隔, i)) * Y)
-                pcb.LineTo(CInt(bNai(X終, i)), CInt(bNai(Y終, i)) - CInt("0" & bNai(間隔, i)) * Y)
                 ' Colour "2" strokes with no ink and "0" resets the stroke colour. Anything else,
                 ' including empty, gives magenta, unlike 線 rows in MK_1.
                 If bNai(色, i) = "2" Then
@@ -897,6 +903,8 @@ Err_POT:
                 Else
                     pcb.SetLineDash(1000, 0)
                 End If
+                pcb.MoveTo(CInt(bNai(X始, i)), CInt(bNai(Y始, i)) - CInt("0" & bNai(間隔, i)) * Y)
+                pcb.LineTo(CInt(bNai(X終, i)), CInt(bNai(Y終, i)) - CInt("0" & bNai(間隔, i)) * Y)
                 pcb.Stroke()
 
             End If
@@ -952,9 +960,9 @@ Err_POT:
                 iCnt += 1 : B(0, iCnt) = "10" : B(1, iCnt) = "-"
             ElseIf M = "A" Then
                 ' Each letter takes two entries. The first is "A" for A–J, "B" for K–T or "C" for
-                ' U–Z, weighted 11. The second is the letter's place within that group, weighted
-                ' by that digit. Characters not listed here, such as lower case or spaces, are
-                ' skipped.
+                ' U–Z, weighted 11, 12 or 13. The second is the letter's place within that group,
+                ' weighted by that digit. Characters not listed here, such as lower case or spaces,
+                ' are skipped.
                 iCnt += 2 : B(1, iCnt - 1) = "A" : B(1, iCnt) = "0" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "0"
             ElseIf M = "B" Then
                 iCnt += 2 : B(1, iCnt - 1) = "A" : B(1, iCnt) = "1" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "1"
@@ -975,37 +983,37 @@ Err_POT:
             ElseIf M = "J" Then
                 iCnt += 2 : B(1, iCnt - 1) = "A" : B(1, iCnt) = "9" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "9"
             ElseIf M = "K" Then
-                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "0" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "0"
+                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "0" : B(0, iCnt - 1) = "12" : B(0, iCnt) = "0"
             ElseIf M = "L" Then
-                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "1" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "1"
+                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "1" : B(0, iCnt - 1) = "12" : B(0, iCnt) = "1"
             ElseIf M = "M" Then
-                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "2" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "2"
+                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "2" : B(0, iCnt - 1) = "12" : B(0, iCnt) = "2"
             ElseIf M = "N" Then
-                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "3" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "3"
+                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "3" : B(0, iCnt - 1) = "12" : B(0, iCnt) = "3"
             ElseIf M = "O" Then
-                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "4" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "4"
+                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "4" : B(0, iCnt - 1) = "12" : B(0, iCnt) = "4"
             ElseIf M = "P" Then
-                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "5" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "5"
+                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "5" : B(0, iCnt - 1) = "12" : B(0, iCnt) = "5"
             ElseIf M = "Q" Then
-                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "6" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "6"
+                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "6" : B(0, iCnt - 1) = "12" : B(0, iCnt) = "6"
             ElseIf M = "R" Then
-                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "7" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "7"
+                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "7" : B(0, iCnt - 1) = "12" : B(0, iCnt) = "7"
             ElseIf M = "S" Then
-                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "8" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "8"
+                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "8" : B(0, iCnt - 1) = "12" : B(0, iCnt) = "8"
             ElseIf M = "T" Then
-                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "9" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "9"
+                iCnt += 2 : B(1, iCnt - 1) = "B" : B(1, iCnt) = "9" : B(0, iCnt - 1) = "12" : B(0, iCnt) = "9"
             ElseIf M = "U" Then
-                iCnt += 2 : B(1, iCnt - 1) = "C" : B(1, iCnt) = "0" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "0"
+                iCnt += 2 : B(1, iCnt - 1) = "C" : B(1, iCnt) = "0" : B(0, iCnt - 1) = "13" : B(0, iCnt) = "0"
             ElseIf M = "V" Then
-                iCnt += 2 : B(1, iCnt - 1) = "C" : B(1, iCnt) = "1" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "1"
+                iCnt += 2 : B(1, iCnt - 1) = "C" : B(1, iCnt) = "1" : B(0, iCnt - 1) = "13" : B(0, iCnt) = "1"
             ElseIf M = "W" Then
-                iCnt += 2 : B(1, iCnt - 1) = "C" : B(1, iCnt) = "2" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "2"
+                iCnt += 2 : B(1, iCnt - 1) = "C" : B(1, iCnt) = "2" : B(0, iCnt - 1) = "13" : B(0, iCnt) = "2"
             ElseIf M = "X" Then
-                iCnt += 2 : B(1, iCnt - 1) = "C" : B(1, iCnt) = "3" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "3"
+                iCnt += 2 : B(1, iCnt - 1) = "C" : B(1, iCnt) = "3" : B(0, iCnt - 1) = "13" : B(0, iCnt) = "3"
             ElseIf M = "Y" Then
-                iCnt += 2 : B(1, iCnt - 1) = "C" : B(1, iCnt) = "4" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "4"
+                iCnt += 2 : B(1, iCnt - 1) = "C" : B(1, iCnt) = "4" : B(0, iCnt - 1) = "13" : B(0, iCnt) = "4"
             ElseIf M = "Z" Then
-                iCnt += 2 : B(1, iCnt - 1) = "C" : B(1, iCnt) = "5" : B(0, iCnt - 1) = "11" : B(0, iCnt) = "5"
+                iCnt += 2 : B(1, iCnt - 1) = "C" : B(1, iCnt) = "5" : B(0, iCnt - 1) = "13" : B(0, iCnt) = "5"
             End If
         Next
 
