@@ -51,7 +51,7 @@ Public Class Cファイルダイアログ
             strエラー情報 = ex.Message
 
         Finally
-
+            fdFile.Dispose()
         End Try
 
         Return blnReturn
@@ -70,7 +70,7 @@ Public Class Cファイルダイアログ
         Dim blnReturn As Boolean = False
 
         ''ファイルダイアログ選択ダイアログの生成
-        Dim objFileDialog As New OpenFileDialog
+        Using objFileDialog As New OpenFileDialog
 
         With objFileDialog
 
@@ -105,6 +105,7 @@ Public Class Cファイルダイアログ
             End If
 
         End With
+        End Using
 
         Return blnReturn
     End Function
