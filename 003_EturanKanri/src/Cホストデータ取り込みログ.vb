@@ -217,6 +217,8 @@ Public Class Cホストデータ取り込みログ
                 bolReturn = .Open(strログファイルパス & strログファイル名称, Me.文字エンコーディング)
                 If bolReturn Then
                     bolReturn = .テキスト１行出力(Me.ホストデータファイル, True)
+                Else
+                    mobjログ = Nothing
                 End If
                 If Not bolReturn Then
                     mstrエラー内容 = .エラー内容
