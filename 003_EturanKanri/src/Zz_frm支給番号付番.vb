@@ -57,7 +57,7 @@ Public Class frm支給番号付番
 
     Private Sub frm給付情報作成_Shown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Shown
 
-        If gobjユーザー.IsＤＢ更新可 Then
+        If gobjユーザー.IsＤＢ更新可 AndAlso dJititaiName.Trim <> "" Then
             cmd給付情報作成.Enabled = True
         End If
 
@@ -109,6 +109,8 @@ Public Class frm支給番号付番
 
         Dim gHON As String
         Dim s As String = ""
+        Dim str異動先住所 As String
+        Dim strエラー As String = ""
 
         Dim sai As Integer
         '給付対象者を取得
@@ -119,7 +121,7 @@ Public Class frm支給番号付番
 
         With mobjRecordSet
             num = -1
-            .MoveFirst()
+            If Not .EOF Then .MoveFirst()
             gHON = ""
             ' This starts the array empty, so GetUpperBound(0) is -1 when no rows are read. The
             ' registration block is then skipped and b stays False.
@@ -168,6 +170,7 @@ Public Class frm支給番号付番
 
             If Not b Then
                 Call Me.ShowErrorMessageDB("トランザクションの開始でエラーが発生しました。", gobjDB.エラー内容, "再発送日登録", MessageBoxIcon.Error)
+                Return False
             End If
 
             ' Maximum equals the number of entries. The check below keeps Value from going past
@@ -178,7 +181,9 @@ Public Class frm支給番号付番
             System.Windows.Forms.Application.DoEvents()
 
             For i = 0 To SikyuNo.GetUpperBound(0)
+                str異動先住所 = Nothing
                 If gobjIni情報.基盤連携 = False Then
+                    If SikyuNo(i).基本申請単位.Trim = "" Then Continue For
                     s = ""
                     s = s & "UPDATE " & gobjDBRelate.TableRecipient("個人情報")
                     s = s & " SET "
@@ -187,6 +192,10 @@ Public Class frm支給番号付番
                         s = s & " 支給番号 = " & SikyuNo(i).支給番号
                         s = s & " WHERE"
                         s = s & " 基本申請単位 = " & SikyuNo(i).基本申請単位
+                        If chkIdou.Checked AndAlso Trim(SikyuNo(i).異動先住所) <> "" Then
+                            s = s & " AND 異動先住所１ = ? "
+                            str異動先住所 = SikyuNo(i).異動先住所
+                        End If
                         ' dJititaiName, read at load, picks the recipient filter in mode 0.
                         ' Unlisted names use the ('1','2') filter.
                         Select Case dJititaiName
@@ -213,9 +222,9 @@ Public Class frm支給番号付番
                         s = s & " d_S_ban_2 = '" & SikyuNo(i).支給番号 & "' "
                         s = s & " WHERE"
                         s = s & " d_setai = '" & SikyuNo(i).基本申請単位 & "' "
-                        ' Only this branch narrows the update to the relocation address of the
+                        ' This condition narrows the update to the relocation address of the
                         ' entry.
-                        If chkIdou.Checked And SikyuNo(i).異動先住所.Trim <> "" Then
+                        If chkIdou.Checked AndAlso Trim(SikyuNo(i).異動先住所) <> "" Then
                             ' Single quotes are doubled so the address stays inside its SQL
                             ' literal.
                             s = s & " AND d_Mad1 = '" & Replace(SikyuNo(i).異動先住所, "'", "''") & "' "
@@ -237,9 +246,14 @@ Public Class frm支給番号付番
                     End If
 
                 End If
-                b = gobjDB.DbExecute(s, 60)
+                If str異動先住所 Is Nothing Then
+                    b = gobjDB.DbExecute(s, 60)
+                    strエラー = gobjDB.エラー内容
+                Else
+                    b = パラメータ付き実行(s, Nothing, strエラー, str異動先住所)
+                End If
                 If Not b Then
-                    Call Me.ShowErrorMessageDB("登録中にエラーが発生しました。", gobjDB.エラー内容, "支給番号登録", MessageBoxIcon.Error)
+                    Call Me.ShowErrorMessageDB("登録中にエラーが発生しました。", strエラー, "支給番号登録", MessageBoxIcon.Error)
                     Exit For
                 End If
                 If job_bar.Value < job_bar.Maximum Then
@@ -259,7 +273,7 @@ Public Class frm支給番号付番
             End If
             ' Any failed UPDATE or a failed commit undoes all numbers written in this run.
             If b = False Then
-                b = gobjDB.DbRollbackTrans()
+                gobjDB.DbRollbackTrans()
             End If
 
         End If
