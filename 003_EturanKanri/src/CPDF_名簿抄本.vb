@@ -47,13 +47,14 @@ Friend Class CPDF_名簿抄本
 
                 str異動事由 = st異動情報.str異動事由名
                 Select Case st異動情報.str異動事由
-                    ' Only move-outs fill the date and destination. Every other cause shows just
-                    ' its name.
+                    ' Only move-outs fill the date and destination. Cause 22 shows nothing; every
+                    ' other cause shows just its name.
                     Case CIdo.CODE_CHANGES_国外転出, CIdo.CODE_CHANGES_県外転出, CIdo.CODE_CHANGES_県内転出
                         str異動年月日 = Day_Conv(st異動情報.str異動日, "G.")
                         str異動先自治体名 = st異動情報.str異動先自治体名
                     Case "22"
                         st異動情報.str異動事由 = ""
+                        str異動事由 = String.Empty
                     Case Else
                 End Select
             End If

@@ -316,8 +316,8 @@ Public Class frm名簿_名簿抄本出力
                 Dim G5_新住所処理 As String = String.Empty
                 If st異動情報.str異動事由 <> "" Then
                     G5_wk住変異動事由名 = st異動情報.str異動事由名
-                    ' Only reasons 11, 12 and 13 fill the date and the destination. Every other
-                    ' reason, 22 included, prints just the reason name taken above.
+                    ' Only reasons 11, 12 and 13 fill the date and the destination. Reason 22 prints
+                    ' nothing; every other reason prints just the reason name taken above.
                     Select Case st異動情報.str異動事由
                         Case "11", "12", "13"
                             '転入異動
@@ -333,6 +333,7 @@ Public Class frm名簿_名簿抄本出力
 
                         Case "22"
                             st異動情報.str異動事由 = ""
+                            G5_wk住変異動事由名 = ""
 
                     End Select
                 End If
