@@ -23,6 +23,7 @@ Friend Class C管理ベース_
             If Not mobjRecordSet.EOF Then
                 str抽出条件 = "update e_sencom"
                 blnRet = SQL実行(str抽出条件, 30)
+                If Not blnRet Then strエラー内容 = エラー内容
             End If
         End If
         mobjRecordSet = Nothing
@@ -64,7 +65,7 @@ Friend Class C管理ベース_
         str抽出クエリ += " FROM "
         str抽出クエリ += "("
         str抽出クエリ += " SELECT distinct d_ku, d_maticd"
-        str抽出クエリ += " FROM 名簿閲覧_台帳1.dbo.e_sendai"
+        str抽出クエリ += " FROM " & 台帳DB名(1) & "e_sendai"
         str抽出クエリ += " WHERE d_ku= '@行政区CD'"
         str抽出クエリ += ") as d"
         str抽出クエリ += " WHERE vSENCOM_町丁目.c_key = d.d_maticd"
