@@ -324,6 +324,7 @@ Public Class C受付履歴管理
             bol成功 = gobjDB.DbBeginTrans()
             If bol成功 = False Then
                 mErrorMessage = gobjDB.エラー内容
+                Return False
             End If
         End If
 
@@ -668,9 +669,13 @@ Public Class C受付履歴管理
 
         If bol該当 = False Then Return Nothing
 
-        ' When no person matched, arrKeys is empty and the query has no WHERE, so the history of
-        ' every person is returned.
-        strSql = getSqlHistorySelect(HistoryTable.個人情報, arrKeys)
+        ' When no person matched, arrKeys is empty and a condition that is never true is used, so
+        ' no history is returned.
+        If arrKeys.Count = 0 Then
+            strSql = getSqlHistorySelect(HistoryTable.個人情報, "1=0")
+        Else
+            strSql = getSqlHistorySelect(HistoryTable.個人情報, arrKeys)
+        End If
         arrKeys.Clear()
 
         Rec = New ADODB.Recordset
