@@ -143,6 +143,7 @@ Public Class frm名簿_名簿抄本出力
         '出力先設定出力
         blnイベントキャンセル = gobjIni情報.出力("PDF", "PdfFolder", Me.txtファイル出力先.Text)
         ' The combo value is the ward key (キー１), with "0" meaning the whole city.
+        If Me.cbo行政区.SelectedValue Is Nothing Then Exit Sub
         strPDF出力先 = Me.cbo行政区.SelectedValue.ToString
         blnイベントキャンセル = 名簿データ表示(1, strPDF出力先, Me.txtファイル出力先.Text, Me.opt帳票_選挙人名簿.Checked, Me.opt名簿区分_通常選挙.Checked)
 
@@ -161,6 +162,7 @@ Public Class frm名簿_名簿抄本出力
         Dim objPDF As New IDirect2
         objPDF.PathIDirect2 = System.IO.Path.Combine(Application.StartupPath, "iDirect2")
         objPDF.PathToCreateCsv = System.IO.Path.Combine(Application.StartupPath, "iDirect2\作成")
+        Try
 
         Dim strCsvファイル As String
         Dim lstカラム As New List(Of String)
@@ -395,6 +397,9 @@ Public Class frm名簿_名簿抄本出力
 
         ' This always returns True; failures surface as exceptions to the caller's Try.
         Return True
+        Finally
+            objPDF.Dispose()
+        End Try
     End Function
     Private Function 名簿データ表示(ByVal int台帳ＤＢ番号 As Integer, ByVal str行政区コード As String, ByVal str出力先フォルダ As String, ByVal isMeibo As Boolean, ByVal is通常選挙 As Boolean) As Boolean
         Dim blnRtn As Boolean = False
@@ -428,6 +433,7 @@ Public Class frm名簿_名簿抄本出力
             strSQL = SQL名簿データ検索(str台帳ＤＢ名, str行政区コード, is通常選挙)
             Me.Cursor = Cursors.WaitCursor
             If Not objデータ抽出.データ検索(strSQL, "", False) Then
+                Me.Cursor = Cursors.Default
                 strエラー = str帳票名 & "データの取得でエラーが発生しました。"
                 strエラー = メッセージ編集(strエラー, objデータ抽出.エラー内容)
 
