@@ -254,12 +254,12 @@ Friend Class C帳票_閲覧名簿抄本
                 Else
 #Region "行政区 改頁"
                     ' A new d_ku starts a new sheet named after the district, so records must
-                    ' arrive grouped by district; page and line counters restart at 0 on each
-                    ' sheet.
+                    ' arrive grouped by district; the page counter restarts at 0 on each sheet and
+                    ' the line counter is set full, so the sheet's first record starts a page.
                     If obj抽出.FieldValue("d_ku") <> key_ku Then
                         key_ku = .FieldValue("d_ku")
                         i帳票ページカウンタ += 1
-                        lngDetailCnt = 0
+                        lngDetailCnt = mLineCountDetail
                         lngPageCount = 0
                         With mXlsC
                             .CopySheet(0, i帳票ページカウンタ, obj抽出.FieldValue("行政区名"))
@@ -367,6 +367,9 @@ Friend Class C帳票_閲覧名簿抄本
 
                     lngDetailCnt += 1
                     .MoveNext()
+                    While (Not .EOF) AndAlso (Not .IsOutPut)
+                        .MoveNext()
+                    End While
                     ' AndAlso keeps fields from being read at EOF. The district ends at EOF or
                     ' on a new d_ku; then the rest of the last page is cleared and the leading
                     ' template rows are deleted so page 1 moves to the top.
