@@ -822,6 +822,10 @@ Public Class clsBasePage
 
                     End If
 
+                    If Not res Then
+                        Exit For
+                    End If
+
                 Next
 
             End If
