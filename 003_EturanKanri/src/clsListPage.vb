@@ -1075,6 +1075,7 @@ Public Class clsListPage : Inherits clsBasePage
 
         strErr = String.Empty
         sqlConnection = CreateConnection()
+        Try
         strErr = OpenConnection(sqlConnection)
         bolExec = (strErr.Length = 0)
 
@@ -1281,8 +1282,10 @@ Public Class clsListPage : Inherits clsBasePage
             End If
 
         End If
+        Finally
         CloseConnection(sqlConnection)
         sqlConnection = Nothing
+        End Try
 
         Return strErr
 
