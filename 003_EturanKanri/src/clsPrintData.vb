@@ -160,7 +160,7 @@ Partial Public Class frm申請書印刷
                     ' Only statuses 1_2 and 1_3 belong to the missing-item notice. Answering No
                     ' leaves before the form is disabled.
                     If (chk1_1.Checked Or chk1_4.Checked Or chk1_5.Checked) Then
-                        If MsgBox("不備通知書の対象以外の受付状況が選択されています、このまま出力しますか", MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.YesNo, cTitle) = MsgBoxResult.No Then
+                        If MsgBox("不備通知書の対象以外の受付状況が選択されています、このまま出力しますか", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, cTitle) = MsgBoxResult.No Then
                             Exit Sub
                         End If
                     End If
@@ -228,6 +228,8 @@ Partial Public Class frm申請書印刷
                     Me.ShowInformationMessage("申請書用CSVファイルを出力しました", cTitle)
                 Else
                     Me.ShowErrorMessageCommon("申請書用CSVファイルの出力時にエラーが発生しました", cTitle, MessageBoxIcon.Hand)
+                    Me.Enabled = True
+                    Exit Sub
                 End If
 
                 ' The CSV path records sequence numbers but never sent dates, because it exits
