@@ -122,9 +122,10 @@ Public Class C振込情報管理
                     bln論理エラー = True
                     blnデータ相違 = True
                     mstrエラー内容 = "世帯コード[" & obj口座登録項目.世帯コード & "]のデータが登録済みです。（取り込みデータと相違あり）"
+                Else
+                    ' 台帳データ更新(更新の実行)
+                    blnRtn = 台帳データ更新実行(obj口座登録項目)
                 End If
-                ' 台帳データ更新(更新の実行)
-                blnRtn = 台帳データ更新実行(obj口座登録項目)
             End If
             If blnRtn = True Then
                 ' 給付情報情報登録(更新の実行)
@@ -159,16 +160,16 @@ Public Class C振込情報管理
         If obj口座登録項目_登録済.金融機関コード <> "" Then
             ' Code and number columns are stored as numbers, so leading zeros are stripped before
             ' comparing. For example, an import of "0005" matches a stored "5".
-            bln相違 = bln相違 Or (obj口座登録項目_登録済.金融機関コード <> obj口座登録項目.金融機関コード.TrimStart("0"c))
+            bln相違 = bln相違 Or (obj口座登録項目_登録済.金融機関コード <> If(obj口座登録項目.金融機関コード, "").TrimStart("0"c))
         End If
         If obj口座登録項目_登録済.支店コード <> "" Then
-            bln相違 = bln相違 Or (obj口座登録項目_登録済.支店コード <> obj口座登録項目.支店コード.TrimStart("0"c))
+            bln相違 = bln相違 Or (obj口座登録項目_登録済.支店コード <> If(obj口座登録項目.支店コード, "").TrimStart("0"c))
         End If
         If obj口座登録項目_登録済.口座種類コード <> "" Then
             bln相違 = bln相違 Or (obj口座登録項目_登録済.口座種類コード <> obj口座登録項目.口座種類コード)
         End If
         If obj口座登録項目_登録済.口座番号 <> "" Then
-            bln相違 = bln相違 Or (obj口座登録項目_登録済.口座番号 <> obj口座登録項目.口座番号.TrimStart("0"c))
+            bln相違 = bln相違 Or (obj口座登録項目_登録済.口座番号 <> If(obj口座登録項目.口座番号, "").TrimStart("0"c))
         End If
         If obj口座登録項目_登録済.口座名義人カナ <> "" Then
             bln相違 = bln相違 Or (obj口座登録項目_登録済.口座名義人カナ <> obj口座登録項目.口座名義人カナ)

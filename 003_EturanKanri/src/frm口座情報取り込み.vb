@@ -110,8 +110,10 @@ Public Class frm口座情報取り込み
                 Exit For
             End If
             If blnデータ相違 Then
-                ' 登録済みの口座と違う口座で更新した(登録はする)
+                ' 登録済みの口座と違う口座の行は登録しない
                 objログ.ログ出力(False, intLine + 1, -1, "", str項目, obj振込.エラー内容, True, True)
+                mエラー件数 += 1
+                Continue For
             End If
             m登録件数 += 1
         Next

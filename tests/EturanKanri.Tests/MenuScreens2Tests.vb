@@ -107,15 +107,15 @@ Public Class MenuScreens2Tests
         押す(frm, "cmd取り込み")
         frm.Close()
 
-        Assert.Contains("登録 3件　エラー 5件", mMessages.Last)
-        Assert.Equal("1|1|1|1|1234567|ｷﾕｳﾌ ﾀﾛｳ|0", 値("SELECT [支給方法区分]||'|'||[金融機関コード]||'|'||[支店コード]||'|'||[口座種類コード]||'|'||[口座番号]||'|'||[口座名義人カナ]||'|'||[削除フラグ] FROM 受付.dbo.[振込情報] WHERE [世帯コード]=501"))
+        Assert.Contains("登録 2件　エラー 6件", mMessages.Last)
+        Assert.Equal("1|1|1|1|7654321|ｷﾕｳﾌ ﾀﾛｳ|0", 値("SELECT [支給方法区分]||'|'||[金融機関コード]||'|'||[支店コード]||'|'||[口座種類コード]||'|'||[口座番号]||'|'||[口座名義人カナ]||'|'||[削除フラグ] FROM 受付.dbo.[振込情報] WHERE [世帯コード]=501"))
         Assert.Equal("2|9900|10180|12345671", 値("SELECT [支給方法区分]||'|'||[金融機関コード]||'|'||[支店コード]||'|'||[口座番号] FROM 受付.dbo.[振込情報] WHERE [国籍区分]=1 AND [世帯コード]=503"))
         Assert.Equal(2L, CLng(値("SELECT COUNT(*) FROM 受付.dbo.[定額給付情報] WHERE [状態フラグ]=6 AND [給付方法]='1'")))
         Dim strLog As String = File.ReadAllText(Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Log"), "口座データ取り込み*.log").Max)
         For Each strError As String In {"照会番号の給付情報がありません", "銀行マスタにありません", "口座を登録できない状態です（状態フラグ 8）", "列:5" & vbTab & "口座番号", "項目数が9ではありません（2）"}
             Assert.Contains(strError, strLog)
         Next
-        ' 登録済みと違う口座の行も登録はするので、強制登録不可とは書かない
+        ' 登録済みと違う口座の行は登録しないが、強制登録不可とは書かない
         Assert.Matches("\t行2 \t.*\r?\n.*取り込みデータと相違あり", strLog)
     End Sub
 
