@@ -154,7 +154,7 @@ Public Class frmSampleIdirect2
                 Exit Sub
             End If
 
-            Dim objDirect2 As New IDirect2
+            Using objDirect2 As New IDirect2
 
             objDirect2.PathIDirect2 = "C:\Pdf作成\iDirect2"
             objDirect2.PathToCreateCsv = "C:\Pdf作成\iDirect2\作成"
@@ -213,6 +213,7 @@ Public Class frmSampleIdirect2
             objDirect2.CloseCsv()
 
             objDirect2.CreatePDF("C:\Pdf作成\iDirect2\設計\設計_閲覧.xlsx", "C:\Pdf作成", False)
+            End Using
 
         End With
     End Sub
