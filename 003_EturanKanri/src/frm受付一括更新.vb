@@ -393,7 +393,7 @@ Public Partial Class frm受付一括更新
         End If
 
         If blnOK = False Then
-            blnOK = gobjDB.DbRollbackTrans
+            gobjDB.DbRollbackTrans()
         End If
 
         Return blnOK

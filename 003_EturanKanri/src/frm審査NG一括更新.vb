@@ -474,7 +474,7 @@ Public Class frm審査NG一括更新
             End If
         End If
         If bln更新 = False Then
-            bln更新 = gobjDB.DbRollbackTrans()
+            Call gobjDB.DbRollbackTrans()
         End If
         Return bln更新
 

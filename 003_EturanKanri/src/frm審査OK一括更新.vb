@@ -430,7 +430,7 @@ Private Function UpdateDB(ByRef datAccept As System.DateTime, ByRef datExamine A
         End If
     End If
     If blnResult = False Then
-        blnResult = gobjDB.DbRollbackTrans()
+        gobjDB.DbRollbackTrans()
     End If
 
     Return blnResult
