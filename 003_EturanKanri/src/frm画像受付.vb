@@ -190,7 +190,7 @@ Public Class frm画像受付
         If optSyori3.Checked = False Then Dir1 = SelFolder Else Dir1 = PutFolder
         files = System.IO.Directory.GetFiles(Dir1, "*", System.IO.SearchOption.TopDirectoryOnly)
 
-        If files.Length > -1 Then
+        If files.Length > 0 Then
             ' More than 20000 files are rejected before anything is renamed.
             If files.Length > 20000 Then  '一度に処理するファイル数は2万以内
                 Me.ShowErrorMessageCommon("一度に読み取るファイルが多すぎます", cTitle, MessageBoxIcon.Error)
@@ -198,7 +198,12 @@ Public Class frm画像受付
             End If
             If optSyori1.Checked = True Or optSyori2.Checked = True Then
 
-                ReNameIMGFile(files)
+                Me.Enabled = False
+                Try
+                    ReNameIMGFile(files)
+                Finally
+                    Me.Enabled = True
+                End Try
 
                 Me.ShowInformationMessage(RNCnt & "/" & files.Length & "のファイル名を変更しました", cTitle)
 
@@ -211,7 +216,7 @@ Public Class frm画像受付
                     files = System.IO.Directory.GetFiles(PutFolder, "*", System.IO.SearchOption.TopDirectoryOnly)
                 End If
 
-                If files.Length > -1 Then
+                If files.Length > 0 Then
                     Dim _frm受付一括更新 As New frm受付一括更新()
                     _frm受付一括更新.IMGList = files
                     _frm受付一括更新.ORGFolder = PutFolder
@@ -262,13 +267,13 @@ Public Class frm画像受付
                         ' Overwrite mode: RenameFile fails when the target exists, so an existing
                         ' file of that name is deleted first, in the source folder and again in
                         ' PutFolder.
-                        If My.Computer.FileSystem.FileExists(SelFolder & "\" & BCdata & pEXT) Then
+                        If String.Compare(Path.GetFileName(files(fcnt)), BCdata & pEXT, True) <> 0 AndAlso My.Computer.FileSystem.FileExists(SelFolder & "\" & BCdata & pEXT) Then
                             My.Computer.FileSystem.DeleteFile(SelFolder & "\" & BCdata & pEXT)
                         End If
                         ' RenameFile takes a bare name, so the file stays in SelFolder. Example:
                         ' barcode A123 with JPEG selected turns scan001.jpg into
                         ' SelFolder\A123.JPG, which then moves to PutFolder\A123.JPG.
-                        My.Computer.FileSystem.RenameFile(files(fcnt), BCdata & pEXT)
+                        If String.Compare(Path.GetFileName(files(fcnt)), BCdata & pEXT, True) <> 0 Then My.Computer.FileSystem.RenameFile(files(fcnt), BCdata & pEXT)
                         ReDim Preserve ErrLst(ErrLst.GetUpperBound(0) + 1)
                         ErrLst(ErrLst.GetUpperBound(0)) = "バーコード読取成功：" & files(fcnt) & "→" & BCdata & pEXT
                         If My.Computer.FileSystem.FileExists(PutFolder & "\" & BCdata & pEXT) Then
@@ -369,6 +374,7 @@ Public Class frm画像受付
         ''指定した大きさで取り込む場合
         g.DrawImage(Bmp, destRect, srcRect, GraphicsUnit.Pixel)             'Bmpの必要部分をGr上に書き込み
         g.Dispose()                                             'Grは以後不要
+        Bmp.Dispose()
 
         Dim tmpImage As System.Drawing.Image = Cut
 
@@ -379,10 +385,11 @@ Public Class frm画像受付
                 GetBCDataMulti = result.Text
             End If
 
-            tmpImage.Dispose()
         Catch ex As Exception
             ' After the message, "" is returned and the caller logs the file as a read error.
             Me.ShowErrorMessageException("バーコード読取中にエラーが発生しました。", ex.Message, cTitle, MessageBoxIcon.Error)
+        Finally
+            tmpImage.Dispose()
         End Try
 
     End Function
@@ -547,7 +554,7 @@ Public Class frm画像受付
             Dim strServer As String
             ' The trailing backslash is removed so the path matches dialog-chosen folders in the
             ' equality checks and in path joins.
-            If ServerPath.Substring(ServerPath.Length - 1, 1) = "\" Then
+            If ServerPath.EndsWith("\") Then
                 strServer = ServerPath.Substring(0, ServerPath.Length - 1)
             Else
                 strServer = ServerPath
@@ -615,6 +622,7 @@ Public Class frm画像受付
             '失敗メッセージを表示して、処理を抜ける
             Me.ShowErrorMessageDB("トランザクションの開始でエラーが発生しました。", gobjDB.エラー内容, "再発送日登録",
                                   MessageBoxIcon.Error)
+            Exit Sub
         End If
 
         ' Recomputed here because this button can be used without Start; it must match the type
