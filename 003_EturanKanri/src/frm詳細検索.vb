@@ -535,6 +535,7 @@ Public Class frm詳細検索
         If ret Then
             Dim strOrder As String
             Dim strSql As String
+            Dim strWhere As String = strSqlCondition.Substring(strSqlCondition.IndexOf(" WHERE "))
             ' Each column name is looked up in the generated condition text, and each one found
             ' moves that column to the front of the ORDER BY. Later checks prepend their column,
             ' so the last one found here sorts first.
@@ -550,10 +551,10 @@ Public Class frm詳細検索
             If strSqlCondition.IndexOf("[現住所住所コード]") > 0 Then
                 strOrder = "p.[現住所住所コード]ASC," & strOrder
             End If
-            If strSqlCondition.IndexOf("[世帯コード]") > 0 Then
+            If strWhere.IndexOf("[世帯コード]") > 0 Then
                 strOrder = "p.[世帯コード]ASC," & strOrder
             End If
-            If strSqlCondition.IndexOf("[個人番号]") > 0 Then
+            If strWhere.IndexOf("[個人番号]") > 0 Then
                 strOrder = "p.[個人番号]ASC," & strOrder
             Else
                 strOrder &= ",p.[個人番号]ASC"

@@ -181,7 +181,7 @@ Public Class ReceptionTests
                キー(f, Keys.F2)
                strBarcode = 部品(f, "txtBarcode").Text
            End Sub)
-        Assert.Equal("0000504", strBarcode)
+        Assert.Equal("0000503", strBarcode)
     End Sub
 
     <Fact>
