@@ -317,6 +317,8 @@ Public Class frm申出一覧
                         strメッセージ = "複写する閲覧申出を選択してください。"
                     Case frm申出登録.処理モードenum.更新
                         strメッセージ = "修正する閲覧申出を選択してください。"
+                    Case frm申出登録.処理モードenum.参照
+                        strメッセージ = "参照する閲覧申出を選択してください。"
                     Case frm申出登録.処理モードenum.削除
                         strメッセージ = "削除する閲覧申出を選択してください。"
                 End Select
@@ -349,7 +351,10 @@ Public Class frm申出一覧
         row = getSelectedTopRow()
 
         ' Nothing opens without a selected row.
-        If row < 0 Then Exit Sub
+        If row < 0 Then
+            frm.Dispose()
+            Exit Sub
+        End If
         frm.申請日 = icom_Win.Day_Conv(elt申出(col.非表示_申請日, row).Text, "S")
         frm.申請連番 = elt申出(col.非表示_申請連番, row).Text
         ShowForm(frm)
