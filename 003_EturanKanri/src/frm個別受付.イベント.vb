@@ -165,8 +165,8 @@ Partial Public Class frm個別受付
             Dim strPersonName As String = frm検索.Keyカナ氏名
             Dim strBirthDay As String = frm検索.Key生年月日
 
-            If String.IsNullOrEmpty(strPersonName) Then txtPersonNameKana.Text = strPersonName
-            If String.IsNullOrEmpty(strBirthDay) Then txtPersonBD.Text = strBirthDay
+            If String.IsNullOrEmpty(strPersonName) = False Then txtPersonNameKana.Text = strPersonName
+            If String.IsNullOrEmpty(strBirthDay) = False Then txtPersonBD.Text = strBirthDay
 
         End If
 
