@@ -620,7 +620,7 @@ Partial Public Class frm個別受付
                 strTargetBD = CType(Me.txtPersonBD, TextBox).Text.Trim              ' 生年月日
                 ' Tabs are replaced before trimming, so pasted tab characters do not reach the
                 ' search text.
-                strNameKana = CType(Me.txtPersonNameKana, TextBox).Text.Replace(ControlChars.Tab, ControlChars.NullChar).Trim       ' 氏名カナ
+                strNameKana = CType(Me.txtPersonNameKana, TextBox).Text.Replace(ControlChars.Tab, String.Empty).Trim       ' 氏名カナ
                 If String.IsNullOrEmpty(strNameKana) And String.IsNullOrEmpty(strTargetBD) Then
                     ShowErrorMessageInput("氏名または生年月日を入力してください。")
                     Me.txtPersonNameKana.Select()

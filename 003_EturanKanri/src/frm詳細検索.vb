@@ -119,7 +119,7 @@ Public Class frm詳細検索
         '   Key漢字氏名 の取得（GET）
         '-------------------------------------------------
         Get
-            Return Me.txtPersonName.Text.Replace(vbTab, vbNullChar).Trim
+            Return Me.txtPersonName.Text.Replace(vbTab, String.Empty).Trim
         End Get
 
         '<SET>
@@ -149,7 +149,7 @@ Public Class frm詳細検索
         '-------------------------------------------------
         Get
             Dim strKana As String
-            strKana = Me.txtPersonNameKana.Text.Replace(vbTab, vbNullChar).Trim
+            strKana = Me.txtPersonNameKana.Text.Replace(vbTab, String.Empty).Trim
             If Not String.IsNullOrEmpty(strKana) Then
                 ' Hiragana and full-width input become half-width katakana, so the search compares
                 ' half-width text. The length can grow: "ダ" becomes "ﾀﾞ", two characters, and that
