@@ -345,6 +345,7 @@ Public Class frm履歴情報
         Dim objHistory As ADODB.Recordset
 
         '前回内容のクリア
+        clearShowData()
         mTargetKind = Nothing
         mTargetData = Nothing
         mTargetKind = Me.GetRadioSelectValue(Me.pnlKind)
@@ -474,7 +475,7 @@ DOSEARCH_EXIT:
             End If
 
             If getInputKey Then
-                mSearchKeyカナ氏名 = txtPersonNameKana.Text.Replace(vbTab, vbNullChar).Trim
+                mSearchKeyカナ氏名 = txtPersonNameKana.Text.Replace(vbTab, String.Empty).Trim
                 If Not String.IsNullOrEmpty(mSearchKeyカナ氏名) Then
                     isSearch = True
                     ' The length is taken before the narrowing conversion, so it counts characters
@@ -485,7 +486,7 @@ DOSEARCH_EXIT:
             End If
 
             If getInputKey Then
-                mSearchKey漢字氏名 = txtPersonName.Text.Replace(vbTab, vbNullChar).Trim
+                mSearchKey漢字氏名 = txtPersonName.Text.Replace(vbTab, String.Empty).Trim
                 If Not String.IsNullOrEmpty(mSearchKey漢字氏名) Then
                     isSearch = True
                     inputTextLength += mSearchKey漢字氏名.Length
