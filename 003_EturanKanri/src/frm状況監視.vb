@@ -180,9 +180,12 @@ Public Class frm状況監視
         Else
             ErrorMSG = "受付状況情報が取得できませんでした"
         End If
-        If cnt = -1 Then
+        If ret = True And cnt = -1 Then
             ErrorMSG = "該当する受付状況情報がありませんでした"
             ret = False
+        End If
+        If ret = False Then
+            Return False
         End If
 
         '辞退人数取得
@@ -219,6 +222,9 @@ Public Class frm状況監視
 
         Else
             ErrorMSG = "個人情報が取得できませんでした"
+        End If
+        If ret = False Then
+            Return False
         End If
         '返金人数取得
         sql = ""
@@ -294,6 +300,7 @@ Public Class frm状況監視
                     dUketukeData(cnt).国籍区分 = IIf(IsDBNull(.Fields("国籍区分").Value), 0, .Fields("国籍区分").Value)
                     dUketukeData(cnt).状態フラグ = 10
                     dUketukeData(cnt).人数 = IIf(IsDBNull(.Fields("人数").Value), 0, .Fields("人数").Value)
+                    dUketukeData(cnt).件数 = dUketukeData(cnt).人数
                     .MoveNext()
                 Loop
             End With
@@ -301,11 +308,14 @@ Public Class frm状況監視
         Else
             ErrorMSG = "個人情報が取得できませんでした"
         End If
+        If ret = False Then
+            Return False
+        End If
 
         '総数取得
         sql = ""
-        ' Grouping by 国籍区分 with ORDER BY makes the first row fill index 0 and the second index 1
-        ' of dKensuu and dNinzuu; a third row means an unexpected category and fails the load.
+        ' Grouping by 国籍区分 makes each row fill the index of dKensuu and dNinzuu equal to its
+        ' category, a NULL category counting as 0; any other category value fails the load.
         sql = sql & "SELECT [種別コード],[国籍区分],Count(*)AS[件数],Sum([世帯人数])AS[人数]"
         sql = sql & " FROM 定額給付情報"
         sql = sql & " WHERE [種別コード] = " & gSystemMode
@@ -314,16 +324,18 @@ Public Class frm状況監視
         ret = データ抽出(sql, mobjRecordSet, 1800)
         ' cnt is reused here as the index into dKensuu and dNinzuu.
         cnt = -1
+        Array.Clear(dKensuu, 0, dKensuu.Length)
+        Array.Clear(dNinzuu, 0, dNinzuu.Length)
         If ret = True Then
             With mobjRecordSet
                 Do Until (.EOF)
-                    cnt = cnt + 1
-                    If cnt > 1 Then
+                    cnt = IIf(IsDBNull(.Fields("国籍区分").Value), 0, .Fields("国籍区分").Value)
+                    If cnt < 0 Or cnt > 1 Then
                         ErrorMSG = "国籍区分が不正な給付情報が存在します"
                         ret = False
                     Else
-                        dKensuu(cnt) = IIf(IsDBNull(.Fields("件数").Value), 0, .Fields("件数").Value)
-                        dNinzuu(cnt) = IIf(IsDBNull(.Fields("人数").Value), 0, .Fields("人数").Value)
+                        dKensuu(cnt) += IIf(IsDBNull(.Fields("件数").Value), 0, .Fields("件数").Value)
+                        dNinzuu(cnt) += IIf(IsDBNull(.Fields("人数").Value), 0, .Fields("人数").Value)
                     End If
                     .MoveNext()
                 Loop
@@ -367,6 +379,11 @@ Public Class frm状況監視
         Dim sError As String
         sError = ""
         With spr状況
+            ' Category cells start at 0 so a category with no rows this time shows no earlier figure.
+            For i = 0 To UBound(dJyouhou)
+                spr状況(i, 0).Value = 0
+                spr状況(i, 1).Value = 0
+            Next
             ' Mode 0 fills the sheet with people (人数), mode 1 with applications (件数). Rows follow
             ' 状態, columns 0 and 1 follow 国籍区分, and column 2 holds the row total.
             If gSystemMode = 0 Then
@@ -452,7 +469,6 @@ Public Class frm状況監視
                 For i = 0 To UBound(dUketukeData)
                     If (dUketukeData(i).国籍区分 = 0 Or dUketukeData(i).国籍区分 = 1) Then
                         If dUketukeData(i).状態 = 10 Then
-                            spr状況(dUketukeData(i).状態, dUketukeData(i).国籍区分).Value = dUketukeData(i).件数
                             dJyouhou(dUketukeData(i).状態 - 1) += dUketukeData(i).件数
                         Else
                             If dUketukeData(i).状態 = 0 Then
@@ -460,7 +476,7 @@ Public Class frm状況監視
                                 spr状況(dUketukeData(i).状態, dUketukeData(i).国籍区分).Value = dFurikomiMachi(dUketukeData(i).国籍区分)
                                 dJyouhou(dUketukeData(i).状態) = dJyouhou(dUketukeData(i).状態) + dUketukeData(i).件数
                             Else
-                                spr状況(dUketukeData(i).状態, dUketukeData(i).国籍区分).Value = dUketukeData(i).件数
+                                spr状況(If(dUketukeData(i).状態 = 9, 10, dUketukeData(i).状態), dUketukeData(i).国籍区分).Value = dUketukeData(i).件数
                                 dJyouhou(dUketukeData(i).状態) = dJyouhou(dUketukeData(i).状態) + dUketukeData(i).件数
                             End If
                         End If
@@ -489,21 +505,21 @@ Public Class frm状況監視
                     End If
                 Next
                 dFurikomiMachiGoukei(2) = dFurikomiMachiGoukei(0) + dFurikomiMachiGoukei(1)
-                If (dNinzuu(0) > 0 And dFurikomiMachiGoukei(0) > 0) Then
+                If (dKensuu(0) > 0 And dFurikomiMachiGoukei(0) > 0) Then
                     dRate = dFurikomiMachiGoukei(0) / dKensuu(0)
                 Else
                     dRate = 0
                 End If
                 spr状況(15, 0).Value = dRate * 100
 
-                If (dNinzuu(1) > 0 And dFurikomiMachiGoukei(1) > 0) Then
+                If (dKensuu(1) > 0 And dFurikomiMachiGoukei(1) > 0) Then
                     dRate = dFurikomiMachiGoukei(1) / dKensuu(1)
                 Else
                     dRate = 0
                 End If
                 spr状況(15, 1).Value = dRate * 100
 
-                If ((dNinzuu(0) + dNinzuu(1)) > 0 And dFurikomiMachiGoukei(2) > 0) Then
+                If ((dKensuu(0) + dKensuu(1)) > 0 And dFurikomiMachiGoukei(2) > 0) Then
                     dRate = dFurikomiMachiGoukei(2) / (dKensuu(0) + dKensuu(1))
                 Else
                     dRate = 0
