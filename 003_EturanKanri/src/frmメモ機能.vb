@@ -182,7 +182,7 @@ Public Class frmメモ機能
       End If
     End If
     If blnRtn = False Then
-      blnRtn = gobjDB.DbRollbackTrans()
+      gobjDB.DbRollbackTrans()
     End If
 
     System.Windows.Forms.Application.DoEvents()
