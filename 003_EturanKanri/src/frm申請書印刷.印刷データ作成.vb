@@ -379,7 +379,8 @@ Partial Public Class frm申請書印刷
                             If Len(str住所２) <= 25 Then
                                 dPrintData(lngPrintCountKUBUN).住所4 = str住所２.Trim
                             Else
-                                dPrintData(lngPrintCountKUBUN).住所4 = str住所２.Substring(25)
+                                dPrintData(lngPrintCountKUBUN).住所4 = str住所２.Substring(0, 25)
+                                dPrintData(lngPrintCountKUBUN).文字数超過 = 1
                             End If
                         Else
                             If Len(str住所１) > 25 Then
@@ -419,7 +420,8 @@ Partial Public Class frm申請書印刷
                             If Len(str住所２) <= 20 Then
                                 dPrintData(lngPrintCountKUBUN).住所4 = str住所２.Trim
                             Else
-                                dPrintData(lngPrintCountKUBUN).住所4 = str住所２.Substring(20)
+                                dPrintData(lngPrintCountKUBUN).住所4 = str住所２.Substring(0, 20)
+                                dPrintData(lngPrintCountKUBUN).文字数超過 = 1
                             End If
                         Else
                             If Len(str住所１) > 20 Then
