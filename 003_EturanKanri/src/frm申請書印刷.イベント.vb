@@ -434,6 +434,7 @@ Partial Public Class frm申請書印刷
 		bolRet = gobjDB.DbBeginTrans()
 		If Not bolRet Then
 			Call ShowErrorMessageDB("トランザクションの開始でエラーが発生しました。", gobjDB.エラー内容, "再発送日登録", MessageBoxIcon.Error)
+			Exit Sub
 		End If
 
 		'処理件数セット
@@ -501,6 +502,7 @@ Partial Public Class frm申請書印刷
 			bolRet = gobjDB.DbExecute(strSQL, 60)
 			If Not bolRet Then
 				Call ShowErrorMessageDB("登録中にエラーが発生しました。", gobjDB.エラー内容, "シーケンス番号登録", MessageBoxIcon.Error)
+				Exit For
 			End If
 
 			'給付金情報更新
@@ -520,6 +522,7 @@ Partial Public Class frm申請書印刷
 			bolRet = gobjDB.DbExecute(strSQL, 60)
 			If Not bolRet Then
 				Call ShowErrorMessageDB("登録中にエラーが発生しました。", gobjDB.エラー内容, "再発送日登録", MessageBoxIcon.Error)
+				Exit For
 			End If
 			' This guard keeps Value from going past Maximum, which the ProgressBar would reject.
 			If job_bar.Value < job_bar.Maximum Then
@@ -562,6 +565,7 @@ Partial Public Class frm申請書印刷
 		bolRet = gobjDB.DbBeginTrans()
 		If Not bolRet Then
 			Call ShowErrorMessageDB("トランザクションの開始でエラーが発生しました。", gobjDB.エラー内容, "再発送日登録", MessageBoxIcon.Error)
+			Exit Sub
 		End If
 
 		'dPrintData情報更新
@@ -606,6 +610,7 @@ Partial Public Class frm申請書印刷
 			bolRet = gobjDB.DbExecute(strSQL, 60)
 			If Not bolRet Then
 				Call ShowErrorMessageDB("登録中にエラーが発生しました。", gobjDB.エラー内容, "再発送日登録", MessageBoxIcon.Error)
+				Exit For
 			End If
 
 			If bolRet Then
@@ -617,6 +622,7 @@ Partial Public Class frm申請書印刷
 				bolRet = gobjHistory.BatchTargetSaveProvision(strSQL, HistoryAction.UPDATE)
 				If Not bolRet Then
 					Call ShowErrorMessageDB("登録中にエラーが発生しました。", gobjHistory.ErrorMessage, "再発送日登録", MessageBoxIcon.Error)
+					Exit For
 				End If
 				'----------------------------------------------------------------------------------
 			End If
