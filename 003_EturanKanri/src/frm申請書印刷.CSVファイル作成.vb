@@ -840,6 +840,7 @@ Partial Public Class frm申請書印刷
                                             Next iCNT2
                                         End If
                                     Next iPsn
+                                    i本世帯 = iPsn
                                 End If
 
                             Case 14
@@ -1028,7 +1029,7 @@ Partial Public Class frm申請書印刷
             ' The message carries the representative number, page, column index and member item
             ' index so the failing field can be found. The method then returns False instead of
             ' rethrowing.
-            ShowErrorMessageException(ex.Message & "(代表番号:" & dPrintData(J).代表者番号 & ",ページ:" & K & "/" & JJ & ",出力項目:" & I & ",対象者項目:" & iCNT2 & ")", String.Empty, "CSV出力", MessageBoxIcon.Hand)
+            ShowErrorMessageException(ex.Message & "(代表番号:" & If(J <= dPrintData.GetUpperBound(0), dPrintData(J).代表者番号, String.Empty) & ",ページ:" & K & "/" & JJ & ",出力項目:" & I & ",対象者項目:" & iCNT2 & ")", String.Empty, "CSV出力", MessageBoxIcon.Hand)
             bRtn = False
         End Try
 
