@@ -95,6 +95,7 @@ Public Class frm公表用帳表
                     gobjIni情報.DB_Password & ";Database=" & gobjIni情報.DB_Database
         メモ.con1.ConnectionString = MyCon
         メモ.con2.ConnectionString = MyCon
+        Try
         メモ.con1.Open()
         メモ.con2.Open()
 
@@ -129,6 +130,7 @@ Public Class frm公表用帳表
             Case Else
                 path = MK_KWS()
         End Select
+        If path = "" Then Exit Sub
 
         idr(1).Close()
         メモ.con1.Close()
@@ -138,6 +140,11 @@ Public Class frm公表用帳表
         XlsxCreator1.CloseBook(True)
         Sleep(2000)
         Call GO_exe2(path)
+        Finally
+            If idr(1) IsNot Nothing Then idr(1).Close()
+            メモ.con1.Close()
+            メモ.con2.Close()
+        End Try
 
     End Sub
 #End Region
@@ -152,12 +159,14 @@ Public Class frm公表用帳表
 
         Dim wArray(0) As String
         wArray(0) = ""
+        h基礎(2) = ""
+        h基礎(5) = ""
 
         Call sub基礎(0)
         If gobjIni情報.ExcelFolder <> "" Then
             path = gobjIni情報.ExcelFolder
         Else
-            path = Environment.SpecialFolder.DesktopDirectory
+            path = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
         End If
         path = File_Save(path, "閲覧の公表について_" & h基礎(0) & ".xlsx", "Excelファイル (*.xlsx)|*.xlsx", "ファイルを指定して下さい。")
         If path = "" Then
@@ -327,7 +336,7 @@ Public Class frm公表用帳表
         If gobjIni情報.ExcelFolder <> "" Then
             path = gobjIni情報.ExcelFolder
         Else
-            path = Environment.SpecialFolder.DesktopDirectory
+            path = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
         End If
         path = File_Save(path, "閲覧公表_" & h基礎(0) & ".xlsx", "Excelファイル (*.xlsx)|*.xlsx", "ファイルを指定して下さい。")
         If path = "" Then
