@@ -126,9 +126,11 @@ Public Class frmレイアウト設定
 
             blnRet = True
 
-            ' Zero records is not an error, so this returns True and Shown displays no message.
+            ' Zero records is not an error: the message is shown here, and Shown still enables the
+            ' layout preview button.
             If .レイアウト件数 = 0 Then
                 strメッセージ = "レイアウトのマスタデータが登録されていません。"
+                メッセージ表示_エラー(strメッセージ, "")
                 Return blnRet
             End If
 
