@@ -301,8 +301,10 @@ Partial Public Class frm交付決定書印刷
             mobjRecordSet = Nothing
 
         Else
-            ' Load carries on with an empty 給付金区分Info. The message is only stored here.
             ErrorMSG = "給付金区分情報が取得できませんでした"
+            ShowErrorMessageCommon(ErrorMSG, cTitle, MessageBoxIcon.Hand)
+            Me.Close()
+            Exit Sub
         End If
 
 
@@ -353,6 +355,9 @@ Partial Public Class frm交付決定書印刷
             End With
         Else
             ErrorMSG = "自治体情報が取得できませんでした"
+            ShowErrorMessageCommon(ErrorMSG, cTitle, MessageBoxIcon.Hand)
+            Me.Close()
+            Exit Sub
         End If
 
         ' These municipalities start with chkCName cleared.
