@@ -93,7 +93,7 @@ Partial Public Class frm交付決定書印刷
             End If
 
             ' 1234567 is printed as "1,234,567円".
-            dPrintData(i).給付額計 = Format(dKyuufuData(i).給付額計, "#,###,###") & "円"
+            dPrintData(i).給付額計 = Format(dKyuufuData(i).給付額計, "#,###,##0") & "円"
             dPrintData(i).口座名義人 = dKyuufuData(i).口座名義人カナ
 
             If optType1.Checked Or optType4.Checked Then
