@@ -510,6 +510,7 @@ COPY印刷済:
 SQLError:
         ShowErrorMessageException("印刷情報設定時(MDB)にエラーが発生しました", ErrorToString(Err.Number), cTitle, MessageBoxIcon.Error)
         gConElect.RollbackTrans()
+        CloseDataBase()
         On Error GoTo 0
         Return False
 
