@@ -33,6 +33,7 @@ Partial Public Class frm交付決定書印刷
             gobjDB.エラー内容, _
             "振込み日登録",
             MessageBoxIcon.Error)
+            Return
         End If
 
         If Not pMeisai Then
@@ -71,6 +72,7 @@ Partial Public Class frm交付決定書印刷
                         MessageBoxIcon.Error)
                     End If
                 End If
+                If Not bRtn Then Exit For
             Next
         Else
             '明細ごとの場合
@@ -105,6 +107,7 @@ Partial Public Class frm交付決定書印刷
                                            MessageBoxIcon.Error)
                     End If
                 End If
+                If Not bRtn Then Exit For
             Next
         End If
 
@@ -147,6 +150,7 @@ Partial Public Class frm交付決定書印刷
         Dim strSQL As String = Nothing   'SQL文
         Dim No As Integer
         Dim strDir As String
+        Dim inTrans As Boolean = False
 
         Try
             wMDB = ""
@@ -178,9 +182,12 @@ Partial Public Class frm交付決定書印刷
             ' The 設定 row is committed on its own. The second transaction covers only the 申請書 rows,
             ' so a failure there rolls back those rows but keeps 設定.
             gConElect.BeginTrans()
+            inTrans = True
             gConElect.Execute(strSQL & ";")
             gConElect.CommitTrans()
+            inTrans = False
             gConElect.BeginTrans()
+            inTrans = True
 
 
             '''''''データベース生成処理''''''''
@@ -356,6 +363,7 @@ Partial Public Class frm交付決定書印刷
                 If job_bar.Value < job_bar.Maximum Then job_bar.Value = job_bar.Value + 1
             Next
             gConElect.CommitTrans()
+            inTrans = False
 
             'アクセスを閉じる'
             Call CloseDataBase()
@@ -372,7 +380,7 @@ Partial Public Class frm交付決定書印刷
             End If
 
 
-            gConElect.RollbackTrans()
+            If inTrans Then gConElect.RollbackTrans()
             'アクセスを閉じる'
             Call CloseDataBase()
             Return False
