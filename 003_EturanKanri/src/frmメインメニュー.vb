@@ -155,7 +155,7 @@ Public Class frmメインメニュー
                                            gobjDB.エラー内容, _
                                            "受付関連機能設定", _
                                            MessageBoxIcon.Error)
-                End If
+                Else
 
                 'データが無ければ登録してしまう。
                 wSQLstring = ""
@@ -181,6 +181,7 @@ Public Class frmメインメニュー
                 End If
                 If wRetCode = False Then
                     wRetCode = gobjDB.DbRollbackTrans()
+                End If
                 End If
             End If
 
@@ -217,7 +218,7 @@ Public Class frmメインメニュー
                                            gobjDB.エラー内容, _
                                            "受付関連機能設定", _
                                            MessageBoxIcon.Error)
-                End If
+                Else
 
                 'データが無ければ登録してしまう。
                 wSQLstring = ""
@@ -241,6 +242,7 @@ Public Class frmメインメニュー
                 End If
                 If wRetCode = False Then
                     wRetCode = gobjDB.DbRollbackTrans()
+                End If
                 End If
 
                 '全支給の場合、給付支給選択の機能はＳＫＩＰ
@@ -294,7 +296,7 @@ Public Class frmメインメニュー
                                        gobjDB.エラー内容, _
                                        "受付関連機能設定", _
                                        MessageBoxIcon.Error)
-            End If
+            Else
 
             'データが無ければ登録してしまう。
             wSQLstring = ""
@@ -318,6 +320,7 @@ Public Class frmメインメニュー
             End If
             If wRetCode = False Then
                 wRetCode = gobjDB.DbRollbackTrans()
+            End If
             End If
 
             '初期値
@@ -369,7 +372,7 @@ Public Class frmメインメニュー
                                        gobjDB.エラー内容, _
                                        "受付関連機能設定録", _
                                        MessageBoxIcon.Error)
-            End If
+            Else
 
             'データが無ければ登録してしまう。
             wSQLstring = ""
@@ -393,6 +396,7 @@ Public Class frmメインメニュー
             End If
             If wRetCode = False Then
                 wRetCode = gobjDB.DbRollbackTrans()
+            End If
             End If
 
             '初期値
@@ -443,7 +447,7 @@ Public Class frmメインメニュー
                                        gobjDB.エラー内容, _
                                        "受付関連機能設定録", _
                                        MessageBoxIcon.Error)
-            End If
+            Else
 
             'データが無ければ登録してしまう。
             wSQLstring = ""
@@ -467,6 +471,7 @@ Public Class frmメインメニュー
             End If
             If wRetCode = False Then
                 wRetCode = gobjDB.DbRollbackTrans()
+            End If
             End If
 
             '初期値
