@@ -466,7 +466,7 @@ Partial Public Class frm閲覧名簿抄本出力
 		Dim i世帯人数 As Integer
 		Dim flgReturn As Boolean
 		Dim stt閲覧ログData As C閲覧ログ管理.st閲覧ログ
-		Dim obj帳票 As C帳票_閲覧名簿抄本 = Nothing
+		Dim obj帳票 As C帳票_閲覧名簿抄本 = New C帳票_閲覧名簿抄本()
 
 		'印刷用データの初期化（学校分）
 		With obj帳票
@@ -566,6 +566,7 @@ Partial Public Class frm閲覧名簿抄本出力
 			' to the first row. All groups go into this one file.
 			strDetail = "CSVファイル(" & IO.Path.Combine(i.PathToCreateCsv, strOutTitle & "_" & obj抽出.FieldValue("行政区名") & ".csv") & ")へのデータ出力"
 			i.OpenCsv(strOutTitle & "_" & obj抽出.FieldValue("行政区名") & ".csv")
+			Try
 
 
 			While obj抽出.EOF() = False
@@ -673,7 +674,9 @@ Partial Public Class frm閲覧名簿抄本出力
 
 				obj抽出.MoveNext()
 			End While
-			i.CloseCsv()
+			Finally
+				i.CloseCsv()
+			End Try
 
 			Dim DsgFileName As String = String.Empty
 			' The design file follows the register type: the plain one for a normal election, the
@@ -759,7 +762,7 @@ Partial Public Class frm閲覧名簿抄本出力
 			' The application date is passed as both bounds, and only the first result is kept.
 			If .閲覧申出検索(str申請日, str申請日, 申請連番, True) = False Then
 				strメッセージ = "閲覧申出情報の取得でエラーが発生しました。"
-				strメッセージ &= メッセージ編集(strメッセージ, .エラー内容)
+				strメッセージ = メッセージ編集(strメッセージ, .エラー内容)
 			Else
 				mobj閲覧申出データ = .閲覧申出データ(0)
 				flgReturn = True
