@@ -131,12 +131,11 @@ Public Partial Class frm受付一括更新
         End If
         If メッセージ表示_確認(strメッセージ) = False Then Exit Sub
 
-        ' strメッセージ is passed ByRef. On success it is replaced with the completion message; on
-        ' failure the confirmation text is shown as the warning.
+        ' strメッセージ is passed ByRef. On success it is replaced with the completion message.
         If Me.給付情報更新(strメッセージ, dateAccept) Then
             メッセージ表示_情報(strメッセージ)
         Else
-            メッセージ表示_警告(strメッセージ)
+            メッセージ表示_警告("受付一括更新中にエラーが発生しました。")
         End If
     End Sub
 

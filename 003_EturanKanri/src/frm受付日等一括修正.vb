@@ -129,7 +129,7 @@ Public Class frm受付日等一括修正
             If 給付情報更新(strMsg, datAccept, datExamine, datRegBankInfo) Then
                 メッセージ表示_情報(strMsg, "")
             Else
-                メッセージ表示_警告(strMsg, "")
+                メッセージ表示_警告("受付日等の一括更新中にエラーが発生しました。", "")
             End If
         End If
 

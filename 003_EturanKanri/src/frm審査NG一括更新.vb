@@ -100,7 +100,7 @@ Public Class frm審査NG一括更新
         If 給付情報更新(strMsg, datAccept, datExamine, chrNG) = True Then
             Call メッセージ表示_情報(strMsg, "")
         Else
-            Call メッセージ表示_警告(strMsg, "")
+            Call メッセージ表示_警告("審査NG一括更新中にエラーが発生しました。", "")
         End If
 
     End Sub

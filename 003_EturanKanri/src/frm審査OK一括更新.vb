@@ -143,7 +143,7 @@ Private Sub cmd登録_Click( _
     If Me.給付情報更新(strMessage, datAccept, datExamine) Then
         mdlメイン.メッセージ表示_情報(strMessage, "")
     Else
-        メッセージ表示_警告(strMessage, "")
+        メッセージ表示_警告("審査OK一括更新中にエラーが発生しました。", "")
     End If
 End Sub
 #End Region

@@ -111,7 +111,7 @@ Public Class frm返戻一括更新
             If Me.給付情報更新(wMsg, wChar) Then
                 Call メッセージ表示_情報(wMsg, "")
             Else
-                Call メッセージ表示_警告(wMsg, "")
+                Call メッセージ表示_警告("一括更新中にエラーが発生しました。", "")
             End If
         End If
 
