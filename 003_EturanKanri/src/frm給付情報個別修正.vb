@@ -235,7 +235,7 @@ Public Class frm給付情報個別修正
 
         '入力チェック
 
-        If mE代表者個人番号L = Long.MinValue And mE代表者国籍区分I = Integer.MinValue Then
+        If mE代表者個人番号L = Long.MinValue Or mE代表者国籍区分I = Integer.MinValue Then
             '対象者が未設定
 
             Me.ShowErrorMessageInput("代表者が指定されていません。")
@@ -312,6 +312,7 @@ Public Class frm給付情報個別修正
 
                 m代表者個人番号L = mE代表者個人番号L
                 m国籍区分I = mE代表者国籍区分I
+                m国籍区分S = If(m国籍区分I = 0, "日本人", If(m国籍区分I = 1, "外国人", String.Empty))
 
                 Me.setPersonDataOrder()
             End If
@@ -381,9 +382,10 @@ Public Class frm給付情報個別修正
         If Not CType(rowT.Tag, Boolean) Then Exit Sub
 
         ' Setting suppresses chkHouseholder_CheckedChanged while the detail controls are refilled.
+        Dim stateT As FormState = mFormState
         mFormState = FormState.Setting
         Me.showPersonData(rowT.Index)
-        mFormState = FormState.Shown
+        mFormState = stateT
 
     End Sub
 
@@ -1612,7 +1614,7 @@ Public Class frm給付情報個別修正
             strSQLOrder = "p.[現住所住所コード]ASC," & strSQLOrder
         End If
 
-        If strCondition.IndexOf("[個人番号]") > 0 Then
+        If strCondition.IndexOf("p.[個人番号]=") > 0 Then
             strSQLOrder = "p.[個人番号]ASC," & strSQLOrder
         Else
             strSQLOrder &= ",p.[個人番号]ASC"
@@ -2000,6 +2002,7 @@ Public Class frm給付情報個別修正
 
             strSET = " SET [国籍区分]=" & Me.mE代表者国籍区分I.ToString
             strSET &= " WHERE [種別コード]=" & gSystemMode.ToString
+            strSET &= " AND [国籍区分]=" & Me.m国籍区分I.ToString
             strSET &= " AND [世帯コード]=" & Me.m世帯コードL.ToString
             strSET &= ";"
 
