@@ -326,6 +326,7 @@ Partial Public Class frm名簿データ個別更新
         If OK = True Then
             doSearch_Show()
             setStateView(nmState)
+            doSearch = True
         Else
             ' The form goes back to its state from before the search, keeping whatever view was
             ' shown.
@@ -390,9 +391,9 @@ Partial Public Class frm名簿データ個別更新
                         Select Case pKeys(i).Length
                             Case 4
                                 wBuffer = "p.[生年月日] LIKE '" & pKeys(i).Replace("'", "''") & "____'"
-                            Case 7
+                            Case 6
                                 wBuffer = "p.[生年月日] LIKE '" & pKeys(i).Replace("'", "''") & "__'"
-                            Case 10
+                            Case 8
                                 wBuffer = "p.[生年月日]='" & pKeys(i).Replace("'", "''") & "'"
                         End Select
                     Case 8
