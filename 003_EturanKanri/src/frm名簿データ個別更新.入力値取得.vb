@@ -179,6 +179,7 @@ Partial Public Class frm名簿データ個別更新
                 objResult(0) = lngResult
             Else
                 ShowErrorMessageInput(lblH_PersonNo.Text & "に数値として使用できない値が入力されています。")
+                lngResult = Long.MinValue
             End If
         End If
         If lngResult = Long.MinValue Then
@@ -244,6 +245,7 @@ Partial Public Class frm名簿データ個別更新
                 objResult(2) = lngResult
             Else
                 ShowErrorMessageInput(lblH_FamilyCode.Text & "に数値として使用できない値が設定されています。")
+                lngResult = Long.MinValue
             End If
         End If
         If lngResult = Long.MinValue Then
