@@ -1001,7 +1001,7 @@ Partial Public Class frm名簿データ一括更新
 		
 		If (DBNAME_MEMO Is Nothing) Then
 			DBNAME_MEMO = gobjIni情報.DB_DatabaseM
-			If (DBNAME_MEMO Is Nothing) Or (DBNAME_MEMO.Length < 1) Then
+			If (DBNAME_MEMO Is Nothing) OrElse (DBNAME_MEMO.Length < 1) Then
 				DBNAME_MEMO = DBNAME_DEFAULT_MEMO
 			End If
 			DBNAME_MEMO = DBNAME_MEMO & ".dbo."
@@ -1107,6 +1107,7 @@ Partial Public Class frm名簿データ一括更新
 		'失敗した場合、ロールバック
 		If (Not Rslt) Then
 			gobjDB.DbRollbackTrans()
+			メッセージ表示_エラー(strメッセージ, "")
 		End If
 		System.Windows.Forms.Application.DoEvents()
 		
@@ -1116,7 +1117,6 @@ Partial Public Class frm名簿データ一括更新
 		
 		If Rslt Then
 			Me.Tag = MemoData	'OKの作成
-			Me.Close()
 		End If
 	End Sub
 	
@@ -1166,6 +1166,7 @@ Partial Public Class frm名簿データ一括更新
 		If Not Rslt Then
 			strメッセージ = "メモ情報の登録準備中にエラーが発生しました。"
 			strメッセージ = メッセージ編集(strメッセージ, gobjDB.エラー内容)
+			メッセージ表示_エラー(strメッセージ, "")
 			rs = Nothing
 			Return False
 		End If
@@ -1194,6 +1195,7 @@ Partial Public Class frm名簿データ一括更新
 		End Try
 		If Not Rslt Then
 			pMemoData = False
+			メッセージ表示_エラー(strメッセージ, "")
 		End If
 		Return Rslt
 	End Function
