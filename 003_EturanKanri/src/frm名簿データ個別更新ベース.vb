@@ -258,12 +258,13 @@ Public Class frm名簿データ個別更新ベース
             lblReadOnly.Location = btnCalendar.Location
             lblReadOnly.Size = btnCalendar.Size
 
-            ' The button's text is copied only when the overlay is created, so later changes to it
-            ' are not shown. The button's parent must not be Nothing.
+            ' The button's text is copied when the overlay is created and again each time it is
+            ' reused. The button's parent must not be Nothing.
             pButton.Parent.Controls.Add(lblReadOnly)
             pButton.Tag = lblReadOnly
         Else
             lblReadOnly = pButton.Tag
+            lblReadOnly.Text = pButton.Text.Trim()
         End If
 
         ' Read-only hides the button itself, whereas the check box and radio button versions
