@@ -366,7 +366,7 @@ Public Class idb_Win
 
         Try
             sdr(isw).Clear()
-            adr(isw).Dispose()
+            oadr(isw).Dispose()
             odr(isw).Close()
         Catch ex As Exception
         End Try
@@ -464,7 +464,7 @@ Public Class idb_Win
     Public Shared Function db_Oput(cmd As OleDbCommand, isw As Integer) As Integer
         Dim NumRows As Integer = 0
         Try
-            idr(isw).Close()
+            odr(isw).Close()
         Catch ex As Exception
         End Try
 
@@ -552,8 +552,7 @@ Public Class idb_Win
         cmd = New SqlCommand()
         con.ConnectionString = MyCon
         cmd.Connection = con
-        ' This connection is opened here and not closed. The reader left in idr(isw) keeps using
-        ' it.
+        ' This connection is opened here and closes when the reader left in idr(isw) is closed.
         con.Open()
 
         cmd.CommandText = MySql
@@ -568,7 +567,7 @@ Public Class idb_Win
             End If
 
             idr(isw).Close()
-            idr(isw) = cmd.ExecuteReader()
+            idr(isw) = cmd.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
             If swOpen = True Then
                 If idr(isw).HasRows = True Then
                     idr(isw).Read()
@@ -577,6 +576,7 @@ Public Class idb_Win
 
         Catch ex As Exception
             ' This overload only shows the message and writes no error log.
+            con.Close()
             If MyTry = True Then
                 MessageBox.Show(ex.Message & vbCrLf & MySql)
             Else
