@@ -203,6 +203,22 @@ Public Class BulkAndHistoryTests
     End Sub
 
     <Fact>
+    Public Sub 状況監視は国籍区分の列に数え_更新で無くなった状態は0にする()
+        実行("UPDATE 受付.dbo.[定額給付情報] SET [国籍区分]=1")
+        Dim lst As New List(Of String)
+        メニューから("cmd状況監視", "frm状況監視",
+                 Sub(f)
+                     Dim sht = DirectCast(f.Controls.Find("spr状況", True)(0), GrapeCity.Win.ElTabelle.Sheet)
+                     lst.Add(sht(9, 0).Text & "/" & sht(9, 1).Text)
+                     実行("UPDATE 受付.dbo.[定額給付情報] SET [状態フラグ]=8,[振込み結果]=0")
+                     押す(f, "cmd更新")
+                     lst.Add(sht(0, 1).Text & "/" & sht(7, 1).Text)
+                     f.Close()
+                 End Sub)
+        Assert.Equal({"0/4", "0/4"}, lst)
+    End Sub
+
+    <Fact>
     Public Sub 処理履歴参照は種別ごとに履歴を出し_EXCEL出力はひな形から書く()
         Assert.True(gobjHistory.InsertHistoryProvision(0, 0, 501, HistoryAction.UPDATE))
         Assert.True(gobjHistory.InsertHistoryPerson(1002, 0, HistoryAction.UPDATE))
@@ -281,6 +297,21 @@ Public Class BulkAndHistoryTests
     End Sub
 
     <Fact>
+    Public Sub 支給番号付番は異動先住所ごとに枝番を付け_基本申請単位の無い人は飛ばす()
+        実行("UPDATE 受給者.dbo.[個人情報] SET [基本申請単位]=[世帯コード]")
+        実行("UPDATE 受給者.dbo.[個人情報] SET [異動先住所１]=N'北町１' WHERE [個人番号]=1002")
+        実行("INSERT INTO 受給者.dbo.[個人情報] ([個人番号],[国籍区分],[世帯コード],[定額給付額区分]) VALUES (1009,0,509,'1')")
+        メニューから("cmd支給番号付番", "frm支給番号付番",
+                 Sub(f)
+                     DirectCast(f.Controls.Find("chkIdou", True)(0), CheckBox).Checked = True
+                     押す(f, "cmd給付情報作成")
+                     f.Close()
+                 End Sub)
+        Assert.Equal("支給番号付番処理が終了しました", mMessages.Last)
+        Assert.Equal("5010|5011|5020|", String.Join("|", {1001, 1002, 1003, 1009}.Select(Function(n) CDB.NullToSpace(値("SELECT [支給番号] FROM 受給者.dbo.[個人情報] WHERE [個人番号]=" & n)).ToString)))
+    End Sub
+
+    <Fact>
     Public Sub 給付情報個別更新は代表者を変えて給付額を計算し直し_削除は4つの表から消す()
         実行("INSERT INTO 受付.dbo.[振込情報] ([種別コード],[国籍区分],[世帯コード],[口座番号]) VALUES (0,0,502,1234567)")
         実行("INSERT INTO 受付.dbo.[返金口座情報] ([種別コード],[国籍区分],[世帯コード],[口座番号]) VALUES (0,0,502,7654321)")
@@ -307,6 +338,26 @@ Public Class BulkAndHistoryTests
     End Sub
 
     <Fact>
+    Public Sub 給付情報個別更新は世帯員でない代表者を断り_同じ世帯コードの他の国籍区分の行は変えない()
+        実行("INSERT INTO 受付.dbo.[振込情報] ([種別コード],[国籍区分],[世帯コード],[口座番号]) VALUES (0,1,501,1234567)")
+        実行("UPDATE 受付.dbo.[定額給付情報] SET [代表者番号]=1999 WHERE [世帯コード]=502")
+        メニューから("cmd給付情報個別更新", "frm給付情報個別修正",
+                 Sub(f)
+                     入力Enter(f, "txtBarcode", "0000502")
+                     押す(f, "btnUpdate")
+                     入力Enter(f, "txtBarcode", "0000501")
+                     Dim dgv As DataGridView = DirectCast(f.Controls.Find("dgvFamilyInfo", True)(0), DataGridView)
+                     dgv.CurrentCell = dgv.Rows(1).Cells(1)
+                     DirectCast(f.Controls.Find("chkHouseholder", True)(0), CheckBox).Checked = True
+                     押す(f, "btnUpdate")
+                     f.Close()
+                 End Sub)
+        Assert.Contains("代表者が指定されていません。", mMessages)
+        Assert.Equal("0|0", 給付(502, "[国籍区分]") & "|" & 給付(501, "[国籍区分]"))
+        Assert.Equal("1", 値("SELECT [国籍区分] FROM 受付.dbo.[振込情報] WHERE [世帯コード]=501").ToString)
+    End Sub
+
+    <Fact>
     Public Sub 名簿データ個別更新は個人情報を直し_給付額の無い世帯員は削除する()
         実行("INSERT INTO 受給者.dbo.[個人情報] ([個人番号],[国籍区分],[世帯コード],[漢字氏名],[続柄コード],[定額給付額区分]) VALUES (1009,0,501,N'対象外　某','04','3')")
         メニューから("cmd名簿データ個別更新", "frm名簿データ個別更新",
@@ -330,6 +381,21 @@ Public Class BulkAndHistoryTests
         Assert.Equal("給付　花代", 値("SELECT [漢字氏名] FROM 受給者.dbo.[個人情報] WHERE [個人番号]=1002"))
         Assert.Equal(0L, CLng(値("SELECT COUNT(*) FROM 受給者.dbo.[個人情報] WHERE [個人番号]=1009")))
         Assert.Equal(2L, CLng(値("SELECT COUNT(*) FROM 受付.dbo.[受付処理履歴_個人情報] WHERE [個人番号] IN (1002,1009)")))
+    End Sub
+
+    <Fact>
+    Public Sub 名簿データ個別更新は生年月日の年月日で検索する()
+        Dim strName As String = Nothing
+        メニューから("cmd名簿データ個別更新", "frm名簿データ個別更新",
+                 Sub(f)
+                     f.Controls.Find("txtPersonBD", True)(0).Text = "昭和40年2月2日"
+                     ' 1人に絞れなければ選ぶ画面が出る
+                     mDialogs("frm名簿データ参照") = Sub(d) d.Close()
+                     押す(f, "btnSearch")
+                     strName = f.Controls.Find("txtPersonName", True)(0).Text
+                     f.Close()
+                 End Sub)
+        Assert.Equal("給付　花子", strName)
     End Sub
 
     <Fact>
@@ -376,6 +442,38 @@ Public Class BulkAndHistoryTests
         Assert.Contains("バーコード読取エラー：" & Path.Combine(strFolder(0), "scan3.jpg"), strLog)
         Assert.Equal("0000501.JPG", 値("SELECT [申請書画像ファイル名] FROM 受給者.dbo.[個人情報] WHERE [個人番号]=1001"))
         Assert.Equal(DBNull.Value, 値("SELECT [申請書画像ファイル名] FROM 受給者.dbo.[個人情報] WHERE [個人番号]=1002"))
+    End Sub
+
+    <Fact>
+    Public Sub 画像受付の上書きは既にバーコードの名前の画像を消さずに移す()
+        実行("UPDATE 受付.dbo.[項目名] SET [翻訳２]='0,0',[属性１]='400,200' WHERE [項目種別コード]='63'")
+        Dim strFolder() As String = {"元", "変更済", "受付済"}.Select(Function(x) Directory.CreateDirectory(Path.Combine(mFolder, x)).FullName).ToArray
+        Dim writer As New ZXing.BarcodeWriter With {.Format = ZXing.BarcodeFormat.CODE_39, .Options = New ZXing.Common.EncodingOptions With {.Width = 360, .Height = 120}}
+        Using bmp As New Drawing.Bitmap(400, 200)
+            Using g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp)
+                g.Clear(Drawing.Color.White)
+                g.DrawImage(writer.Write("0000501"), 20, 40)
+            End Using
+            bmp.Save(Path.Combine(strFolder(0), "0000501.JPG"), Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        メニューから("cmd画像受付", "frm画像受付",
+                 Sub(f)
+                     For i As Integer = 0 To 1
+                         Dim strPath As String = strFolder(i)
+                         mDialogs("DialogForm") = Sub(d)
+                                                      DirectCast(d.GetType.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d), FolderBrowserDialog).SelectedPath = strPath
+                                                      d.DialogResult = DialogResult.OK
+                                                  End Sub
+                         押す(f, {"btnSelect", "btnSelect2"}(i))
+                     Next
+                     DirectCast(f.Controls.Find("optSyori1", True)(0), RadioButton).Checked = True
+                     DirectCast(f.Controls.Find("optType2", True)(0), RadioButton).Checked = True
+                     DirectCast(f.Controls.Find("chkOVWrite", True)(0), CheckBox).Checked = True
+                     押す(f, "btnStrat")
+                     f.Close()
+                 End Sub)
+        Assert.Contains("1/1のファイル名を変更しました", mMessages)
+        Assert.Equal({"0000501.JPG"}, Directory.GetFiles(strFolder(1)).Select(Function(x) Path.GetFileName(x)))
     End Sub
 
     ''' <summary>ファイル選択の画面でファイル名を入れて開く。</summary>

@@ -131,6 +131,21 @@ Public Class PrintingTests
     End Sub
 
     <Fact>
+    Public Sub 申請書CSVは世帯員が3行目に及んでも順に書く()
+        For n As Integer = 3 To 12
+            実行("INSERT INTO 受給者.dbo.[個人情報] ([個人番号],[国籍区分],[世帯コード],[漢字氏名],[続柄コード],[性別],[生年月日],[定額給付額区分]) VALUES (" & (1000 + n) & ",0,501,N'世帯員" & n.ToString("00") & "','04','1','19900101','2')")
+        Next
+        実行("UPDATE 項目名 SET 翻訳１ = N'富士宮市' WHERE 項目種別コード = '01' AND キー１ = '1'")
+        Dim frm As New frm申請書印刷
+        押す(frm, "cmdPrint", "chk1_4", "1", "chkCSV", "1")
+        frm.Close()
+        ' 1行に5人ずつ、3行目は11人目から
+        Dim strLines() As String = File.ReadAllLines(Path.Combine(mApp, "臨時福祉給付金申請書.CSV"))
+        Assert.Equal(3, strLines.Length)
+        Assert.Contains(vbTab & "世帯員11" & vbTab, strLines(2))
+    End Sub
+
+    <Fact>
     Public Sub 交付通知書印刷は交付通知書を印刷し_振込予定日と支給通知書発送日と履歴を書く()
         実行("UPDATE 受付.dbo.[定額給付情報] SET [状態フラグ] = 6")
         Dim str振込予定日 As String = C日付.和暦変換(Now.AddDays(7), "gy年M月d日")
