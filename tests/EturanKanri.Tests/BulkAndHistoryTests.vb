@@ -400,28 +400,13 @@ Public Class BulkAndHistoryTests
 
     <Fact>
     Public Sub 画像受付はバーコードで画像の名前を変えて一括受付に渡し_画像情報設定は代表者に画像名を入れる()
-        実行("UPDATE 受付.dbo.[項目名] SET [翻訳２]='0,0',[属性１]='400,200' WHERE [項目種別コード]='63'")
-        Dim strFolder() As String = {"元", "変更済", "受付済"}.Select(Function(x) Directory.CreateDirectory(Path.Combine(mFolder, x)).FullName).ToArray
-        Dim writer As New ZXing.BarcodeWriter With {.Format = ZXing.BarcodeFormat.CODE_39, .Options = New ZXing.Common.EncodingOptions With {.Width = 360, .Height = 120}}
+        Dim strFolder() As String = 画像受付のフォルダを作る()
         For Each str As String() In {New String() {"scan1.jpg", "0000501"}, New String() {"scan2.jpg", "0000502"}, New String() {"scan3.jpg", Nothing}}
-            Using bmp As New Drawing.Bitmap(400, 200)
-                Using g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp)
-                    g.Clear(Drawing.Color.White)
-                    If str(1) IsNot Nothing Then g.DrawImage(writer.Write(str(1)), 20, 40)
-                End Using
-                bmp.Save(Path.Combine(strFolder(0), str(0)), Drawing.Imaging.ImageFormat.Jpeg)
-            End Using
+            画像を書く(Path.Combine(strFolder(0), str(0)), str(1))
         Next
         メニューから("cmd画像受付", "frm画像受付",
                  Sub(f)
-                     For i As Integer = 0 To 2
-                         Dim strPath As String = strFolder(i)
-                         mDialogs("DialogForm") = Sub(d)
-                                                      DirectCast(d.GetType.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d), FolderBrowserDialog).SelectedPath = strPath
-                                                      d.DialogResult = DialogResult.OK
-                                                  End Sub
-                         押す(f, {"btnSelect", "btnSelect2", "btnSelect3"}(i))
-                     Next
+                     フォルダを選ぶ(f, strFolder)
                      DirectCast(f.Controls.Find("optSyori2", True)(0), RadioButton).Checked = True
                      DirectCast(f.Controls.Find("optType2", True)(0), RadioButton).Checked = True
                      mDialogs("frm受付一括更新") = Sub(d)
@@ -446,26 +431,11 @@ Public Class BulkAndHistoryTests
 
     <Fact>
     Public Sub 画像受付の上書きは既にバーコードの名前の画像を消さずに移す()
-        実行("UPDATE 受付.dbo.[項目名] SET [翻訳２]='0,0',[属性１]='400,200' WHERE [項目種別コード]='63'")
-        Dim strFolder() As String = {"元", "変更済", "受付済"}.Select(Function(x) Directory.CreateDirectory(Path.Combine(mFolder, x)).FullName).ToArray
-        Dim writer As New ZXing.BarcodeWriter With {.Format = ZXing.BarcodeFormat.CODE_39, .Options = New ZXing.Common.EncodingOptions With {.Width = 360, .Height = 120}}
-        Using bmp As New Drawing.Bitmap(400, 200)
-            Using g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp)
-                g.Clear(Drawing.Color.White)
-                g.DrawImage(writer.Write("0000501"), 20, 40)
-            End Using
-            bmp.Save(Path.Combine(strFolder(0), "0000501.JPG"), Drawing.Imaging.ImageFormat.Jpeg)
-        End Using
+        Dim strFolder() As String = 画像受付のフォルダを作る()
+        画像を書く(Path.Combine(strFolder(0), "0000501.JPG"), "0000501")
         メニューから("cmd画像受付", "frm画像受付",
                  Sub(f)
-                     For i As Integer = 0 To 1
-                         Dim strPath As String = strFolder(i)
-                         mDialogs("DialogForm") = Sub(d)
-                                                      DirectCast(d.GetType.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d), FolderBrowserDialog).SelectedPath = strPath
-                                                      d.DialogResult = DialogResult.OK
-                                                  End Sub
-                         押す(f, {"btnSelect", "btnSelect2"}(i))
-                     Next
+                     フォルダを選ぶ(f, strFolder.Take(2).ToArray)
                      DirectCast(f.Controls.Find("optSyori1", True)(0), RadioButton).Checked = True
                      DirectCast(f.Controls.Find("optType2", True)(0), RadioButton).Checked = True
                      DirectCast(f.Controls.Find("chkOVWrite", True)(0), CheckBox).Checked = True
@@ -474,6 +444,36 @@ Public Class BulkAndHistoryTests
                  End Sub)
         Assert.Contains("1/1のファイル名を変更しました", mMessages)
         Assert.Equal({"0000501.JPG"}, Directory.GetFiles(strFolder(1)).Select(Function(x) Path.GetFileName(x)))
+    End Sub
+
+    ''' <summary>画像受付の元・変更済・受付済フォルダを作り、バーコードの読取範囲を画像全体(400x200)にする。</summary>
+    Private Function 画像受付のフォルダを作る() As String()
+        実行("UPDATE 受付.dbo.[項目名] SET [翻訳２]='0,0',[属性１]='400,200' WHERE [項目種別コード]='63'")
+        Return {"元", "変更済", "受付済"}.Select(Function(x) Directory.CreateDirectory(Path.Combine(mFolder, x)).FullName).ToArray
+    End Function
+
+    ''' <summary>白地 400x200 の JPEG を書く。strBarcode があれば CODE 39 で描く。</summary>
+    Private Shared Sub 画像を書く(ByVal strFile As String, ByVal strBarcode As String)
+        Dim writer As New ZXing.BarcodeWriter With {.Format = ZXing.BarcodeFormat.CODE_39, .Options = New ZXing.Common.EncodingOptions With {.Width = 360, .Height = 120}}
+        Using bmp As New Drawing.Bitmap(400, 200)
+            Using g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp)
+                g.Clear(Drawing.Color.White)
+                If strBarcode IsNot Nothing Then g.DrawImage(writer.Write(strBarcode), 20, 40)
+            End Using
+            bmp.Save(strFile, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+    End Sub
+
+    ''' <summary>画像受付のフォルダ選択ボタン(元、変更済、受付済の順)で strFolder を選ぶ。</summary>
+    Private Sub フォルダを選ぶ(ByVal f As Form, ByVal strFolder() As String)
+        For i As Integer = 0 To strFolder.Length - 1
+            Dim strPath As String = strFolder(i)
+            mDialogs("DialogForm") = Sub(d)
+                                         DirectCast(d.GetType.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d), FolderBrowserDialog).SelectedPath = strPath
+                                         d.DialogResult = DialogResult.OK
+                                     End Sub
+            押す(f, {"btnSelect", "btnSelect2", "btnSelect3"}(i))
+        Next
     End Sub
 
     ''' <summary>ファイル選択の画面でファイル名を入れて開く。</summary>
