@@ -21,7 +21,8 @@ Friend Class C管理ベース_
         blnRet = obj管理ベース.データ抽出(str抽出条件, mobjRecordSet, 30, False)
         If blnRet Then
             If Not mobjRecordSet.EOF Then
-                str抽出条件 = "update e_sencom"
+                str抽出条件 = "update e_sencom set c_skey = d.d_ku from (select distinct d_ku, d_maticd from " & 台帳DB名(1) & "e_sendai where d_ku <> '') as d" &
+                              " where e_sencom.c_hd = '50' AND e_sencom.c_id = '22' AND e_sencom.c_skey = '0' AND e_sencom.c_key = d.d_maticd"
                 blnRet = SQL実行(str抽出条件, 30)
                 If Not blnRet Then strエラー内容 = エラー内容
             End If

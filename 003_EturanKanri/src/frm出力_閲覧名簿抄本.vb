@@ -539,15 +539,15 @@ Public Class frm出力_閲覧名簿抄本
             If IsNullOrEmptyTrim(txt抽出人数) Then
                 setError(txt抽出人数, pCtrl)
             Else
-                obj選挙人台帳.出力件数 = CInt(txt抽出人数.Text)
+                If Not Integer.TryParse(txt抽出人数.Text, obj選挙人台帳.出力件数) Then setError(txt抽出人数, pCtrl)
             End If
             If chk抽出開始位置指定.Checked Then
                 If IsNullOrEmptyTrim(txt抽出開始ページ) Then
                     setError(txt抽出開始ページ, pCtrl)
                 Else
-                    obj選挙人台帳.出力開始ページ = CInt(txt抽出開始ページ.Text)
+                    If Not Integer.TryParse(txt抽出開始ページ.Text, obj選挙人台帳.出力開始ページ) Then setError(txt抽出開始ページ, pCtrl)
                     If Not IsNullOrEmptyTrim(txt抽出開始行) Then
-                        obj選挙人台帳.出力開始行 = CInt(txt抽出開始行.Text)
+                        If Not Integer.TryParse(txt抽出開始行.Text, obj選挙人台帳.出力開始行) Then setError(txt抽出開始行, pCtrl)
                     End If
                 End If
             End If

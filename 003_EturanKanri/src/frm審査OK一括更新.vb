@@ -397,7 +397,7 @@ Private Function UpdateDB(ByRef datAccept As System.DateTime, ByRef datExamine A
             End If
         End If
         'カレント給付額を更新する
-        If Not dtiSrc.給付額I Is Nothing Then
+        If Not dtiSrc Is Nothing AndAlso Not dtiSrc.給付額I Is Nothing Then
             strSQL &= ",[給付額計]=" & GetValuePaySum(dtiSrc.世帯人数I, dtiSrc.給付額I, dtiSrc.給付辞退B).ToString
             strSQL &= ",[世帯人数]=" & GetValueTargetCount(dtiSrc.世帯人数I, dtiSrc.給付額I).ToString
         End If

@@ -74,6 +74,7 @@ Public Class frm項目名登録行政区
     With mobj項目名管理
       If .項目名件数 = 0 Then
         strメッセージ = "項目種別名のマスタデータが登録されていません。"
+        項目種別表示 = False
         Exit Function
       End If
 

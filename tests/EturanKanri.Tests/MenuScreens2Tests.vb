@@ -119,9 +119,8 @@ Public Class MenuScreens2Tests
         Assert.Matches("\t行2 \t.*\r?\n.*取り込みデータと相違あり", strLog)
     End Sub
 
-    <Fact>
-    Public Sub 閲覧名簿抄本出力は抄本の申出を開くと申出の範囲で名簿を検索する()
-        ' 名簿の DB は無いので、申出・閲覧者・閲覧範囲・詳細設定の表だけを作る
+    ''' <summary>名簿の DB は無いので、申出・閲覧者・閲覧範囲・詳細設定の表だけを作る</summary>
+    Private Shared Sub 申出の表を作る()
         実行("CREATE TABLE E_SENSIN (s_sday VARCHAR(8), s_renban INT, s_ku VARCHAR(2), s_houcd VARCHAR(2), s_mna NVARCHAR(40), s_mad NVARCHAR(40), s_sna NVARCHAR(40), s_sad NVARCHAR(40), s_mokuteki NVARCHAR(40), s_hanni NVARCHAR(40))")
         実行("CREATE TABLE E_SENETU (e_sday VARCHAR(8), e_renban INT, e_erenban INT, e_name NVARCHAR(40), e_ad NVARCHAR(40))")
         実行("CREATE TABLE E_SENHAN (h_sday VARCHAR(8), h_renban INT, h_hannikbn VARCHAR(1), h_hannicd VARCHAR(10))")
@@ -130,13 +129,36 @@ Public Class MenuScreens2Tests
         Next
         実行("INSERT INTO E_SENSIN VALUES ('20150401', 1, '01', '01', N'申出者', N'本町', N'責任者', N'本町', N'調査', N'全域')")
         実行("INSERT INTO E_SENHAN VALUES ('20150401', 1, '1', '001')")
+    End Sub
 
+    <Fact>
+    Public Sub 閲覧名簿抄本出力は抄本の申出を開くと申出の範囲で名簿を検索する()
+        申出の表を作る()
         Dim frm As New frm閲覧名簿抄本出力 With {.申請日 = "20150401", .申請連番 = "1"}
         押す(frm, "cmd検索")
         frm.Close()
 
         ' 開いた時と検索ボタンの2回とも、入力を求めずに名簿の検索まで進む(ここでは名簿の表が無いと知らせる)
         Assert.Equal({"名簿データの検索でエラーが発生しました。", "名簿データの検索でエラーが発生しました。"}, mMessages.Select(Function(m) m.Split(vbCr)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub 閲覧名簿抄本の出力画面は貼り付けた数字でない抽出人数を入力の誤りとする()
+        申出の表を作る()
+        Dim frm As New frm出力_閲覧名簿抄本 With {.申請日 = "20150401", .申請連番 = "1"}
+        押す(frm, "cmd検索")
+        frm.Controls.Find("txt抽出人数", True)(0).Text = "10件"
+        押す(frm, "cmd検索")
+        frm.Close()
+        Assert.Equal("検索条件の入力を確認してください。", mMessages.Last)
+    End Sub
+
+    <Fact>
+    Public Sub 行政区別の項目名登録は項目種別のマスタが無ければそう知らせる()
+        実行("CREATE TABLE E_SENCOM (c_hd VARCHAR(2), c_id VARCHAR(2), c_key VARCHAR(10), c_skey VARCHAR(10), c_sskey VARCHAR(10), c_data NVARCHAR(40))")
+        Dim frm As New frm項目名登録行政区
+        押す(frm, "cmd戻る")
+        Assert.Equal({"項目種別名のマスタデータが登録されていません。"}, mMessages.Select(Function(m) m.Split(vbCr)(0)))
     End Sub
 
     <Fact>
