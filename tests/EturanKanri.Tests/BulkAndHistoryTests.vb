@@ -287,28 +287,27 @@ Public Class BulkAndHistoryTests
     Public Sub 支給番号付番は基本申請単位ごとに給付対象者へ支給番号を付ける()
         実行("UPDATE 受給者.dbo.[個人情報] SET [基本申請単位]=[世帯コード]")
         実行("INSERT INTO 受給者.dbo.[個人情報] ([個人番号],[国籍区分],[世帯コード],[基本申請単位],[定額給付額区分]) VALUES (1009,0,502,502,'3')")
+        Assert.Equal("501|501|502|", 支給番号付番(False))
+    End Sub
+
+    ''' <summary>メニューから支給番号付番を開いて(異動先住所で分割するかを選び)付番し、個人 1001,1002,1003,1009 の支給番号を | でつないで返す。</summary>
+    Private Function 支給番号付番(ByVal bln分割 As Boolean) As String
         メニューから("cmd支給番号付番", "frm支給番号付番",
                  Sub(f)
+                     DirectCast(f.Controls.Find("chkIdou", True)(0), CheckBox).Checked = bln分割
                      押す(f, "cmd給付情報作成")
                      f.Close()
                  End Sub)
         Assert.Equal("支給番号付番処理が終了しました", mMessages.Last)
-        Assert.Equal("501|501|502|", String.Join("|", {1001, 1002, 1003, 1009}.Select(Function(n) CDB.NullToSpace(値("SELECT [支給番号] FROM 受給者.dbo.[個人情報] WHERE [個人番号]=" & n)).ToString)))
-    End Sub
+        Return String.Join("|", {1001, 1002, 1003, 1009}.Select(Function(n) CDB.NullToSpace(値("SELECT [支給番号] FROM 受給者.dbo.[個人情報] WHERE [個人番号]=" & n)).ToString))
+    End Function
 
     <Fact>
     Public Sub 支給番号付番は異動先住所ごとに枝番を付け_基本申請単位の無い人は飛ばす()
         実行("UPDATE 受給者.dbo.[個人情報] SET [基本申請単位]=[世帯コード]")
         実行("UPDATE 受給者.dbo.[個人情報] SET [異動先住所１]=N'北町１' WHERE [個人番号]=1002")
         実行("INSERT INTO 受給者.dbo.[個人情報] ([個人番号],[国籍区分],[世帯コード],[定額給付額区分]) VALUES (1009,0,509,'1')")
-        メニューから("cmd支給番号付番", "frm支給番号付番",
-                 Sub(f)
-                     DirectCast(f.Controls.Find("chkIdou", True)(0), CheckBox).Checked = True
-                     押す(f, "cmd給付情報作成")
-                     f.Close()
-                 End Sub)
-        Assert.Equal("支給番号付番処理が終了しました", mMessages.Last)
-        Assert.Equal("5010|5011|5020|", String.Join("|", {1001, 1002, 1003, 1009}.Select(Function(n) CDB.NullToSpace(値("SELECT [支給番号] FROM 受給者.dbo.[個人情報] WHERE [個人番号]=" & n)).ToString)))
+        Assert.Equal("5010|5011|5020|", 支給番号付番(True))
     End Sub
 
     <Fact>
